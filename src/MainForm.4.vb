@@ -1,0 +1,510 @@
+Imports System.IO
+Imports System.Drawing.Imaging
+Imports ImageMagick
+Imports ImageMagick.Formats
+
+Partial Public NotInheritable Class MainForm
+    Inherits Form
+
+
+#Region "SAVE_EXPORT"
+
+    Private Sub SaveImageClick(sender As Object, e As MouseEventArgs)
+        ' Topmost is dropped while the dialogs are open so they are not hidden behind the pinned
+        ' window. It is restored at SaveExit on every path.
+        If My.Settings.PinnedToTop Then NativeMethods.SetTopMost(CLng(Me.Handle), False)
+        Try
+            Dim LFnExtS As String = Path.GetExtension(AppState.CurrentFilePath)
+            Dim LFnStr As String : LFnStr = Nothing
+            ' With no extension in the current path, a default extension is used both for the
+            ' suggested name and for the filter lookup.
+            If LFnExtS.Length = 0 Then
+                LFnExtS = Localizer.GetString(-1204994331)
+                LFnStr = AppState.CurrentFilePath & Localizer.GetString(-1204953128) & LFnExtS
+            Else
+                LFnStr = AppState.CurrentFilePath.Remove(AppState.CurrentFilePath.Length - (LFnExtS.Length)) & Localizer.GetString(-1204953128) & LFnExtS
+            End If
+
+            Dim LExtToIndex As Integer : LExtToIndex = 0
+            ' The filter alternates description and pattern, so indices 2, 4, 6 and so on are
+            ' checked. The running count becomes FilterIndex: a hit at index 4 gives 2. With no
+            ' hit it stays 0.
+            Dim LCBSplit As String() = AppState.SaveAsExtensions.Split("|"c)
+            Dim LExtCount As Integer : LExtCount = 0
+            For L As Integer = 2 To LCBSplit.Length - 1 Step 2
+                LExtCount += 1
+                ' Contains is a substring test, so the first entry holding the extension text
+                ' wins.
+                If LCBSplit(L).Contains(LFnExtS) Then
+                    LExtToIndex = LExtCount
+                    Exit For
+                End If
+            Next
+
+            ' The stored folder may have been removed since last use. The Desktop replaces it and
+            ' is persisted at once.
+            If Directory.Exists(My.Settings.DefaultSaveDirectory) = False Then
+                My.Settings.DefaultSaveDirectory = My.Computer.FileSystem.SpecialDirectories.Desktop
+                My.Settings.Save()
+            End If
+
+            Dim LSaveDlg As New SaveFileDialog()
+            LSaveDlg.InitialDirectory = My.Settings.DefaultSaveDirectory
+            ' RestoreDirectory keeps the dialog from changing the process working directory.
+            LSaveDlg.FileName = Path.GetFileNameWithoutExtension(LFnStr) : LSaveDlg.Filter = AppState.SaveAsFilter : LSaveDlg.FilterIndex = LExtToIndex : LSaveDlg.RestoreDirectory = True
+            If LSaveDlg.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                ' DoEvents lets the wait cursor show before the save blocks the UI thread.
+                Cursor = Cursors.WaitCursor : Application.DoEvents()
+                Dim LSaveDlgDIS_ As String = LSaveDlg.FileName : Dim LSavePathExt As String = Path.GetExtension(LSaveDlgDIS_).ToLower
+                Dim LSaveDlgIMG_ As Bitmap = New Bitmap(CropToOriginal())
+                ' Files saved through the PNG and GIF branches skip the warning about applied
+                ' filters being lost.
+                If LSavePathExt <> Localizer.GetString(-1204994350) AndAlso LSavePathExt <> Localizer.GetString(-1204994308) Then
+                    Dim LFilterBD As Boolean = False : Dim LFilterGS As Boolean = False
+                    ' Both flags are set by reference. The confirmation text is assembled
+                    ' differently for one flag or both.
+                    AppState.CheckAppliedFilters(LSaveDlgIMG_, LFilterBD, LFilterGS)
+                    If LFilterBD OrElse LFilterGS Then
+                        Dim LConfirmTX As String = Localizer.GetString(-1204953168)
+                        If LFilterBD AndAlso LFilterGS <> False Then
+                            LConfirmTX += Localizer.GetString(-1204953207)
+                        ElseIf LFilterBD Then
+                            LConfirmTX += Localizer.GetString(-1204953519)
+                        Else
+                            LConfirmTX += Localizer.GetString(-1204953548)
+                        End If
+                        LConfirmTX += Localizer.GetString(-1204953573)
+                        If LFilterBD AndAlso LFilterGS <> False Then
+                            LConfirmTX += Localizer.GetString(-1204953358)
+                        Else
+                            LConfirmTX += Localizer.GetString(-1204953371)
+                        End If
+                        LConfirmTX = LConfirmTX & Localizer.GetString(-1204953398) & LSavePathExt.Remove(0, 1) & Localizer.GetString(-1204953441)
+                        If LFilterBD AndAlso LFilterGS <> False Then
+                            LConfirmTX += Localizer.GetString(-1204953788)
+                        Else
+                            LConfirmTX += Localizer.GetString(-1204953810)
+                        End If
+                        ' This text replacement is applied only when SourceTag matches the given
+                        ' value.
+                        If AppState.SourceTag = Localizer.GetString(-1205008991) Then LConfirmTX = LConfirmTX.Replace(Localizer.GetString(-1204983861), Localizer.GetString(-1204983866))
+                        If MessageBox.Show(LConfirmTX, Localizer.GetString(-1204988801), MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation) = Windows.Forms.DialogResult.Yes Then
+                            ' Accepting switches the target to the PNG branch's extension, both in
+                            ' the path and in the Select below.
+                            LSaveDlgDIS_ = LSaveDlgDIS_.Replace(LSavePathExt, Localizer.GetString(-1204994350))
+                            LSavePathExt = Localizer.GetString(-1204994350)
+                            ' If the new PNG name already exists and overwrite is declined, the
+                            ' jump skips the save and leaves the stored folder unchanged.
+                            If File.Exists(LSaveDlgDIS_) AndAlso MessageBox.Show(Path.GetFileName(LSaveDlgDIS_) & Localizer.GetString(-1204953838), Localizer.GetString(-1204953625), MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation) = Windows.Forms.DialogResult.No Then
+                                Cursor = Cursors.Default
+                                GoTo SaveExit
+                            End If
+                        End If
+                    End If
+                End If
+                Select Case LSavePathExt
+                    Case Localizer.GetString(-1204994530) : LSaveDlgIMG_.Save(LSaveDlgDIS_, ImageFormat.Bmp)
+                    Case Localizer.GetString(-1204994549) : LSaveDlgIMG_.Save(LSaveDlgDIS_, ImageFormat.Emf)
+                    Case Localizer.GetString(-1204994560) : LSaveDlgIMG_.Save(LSaveDlgDIS_, ImageFormat.Exif)
+                    Case Localizer.GetString(-1204994308) : LSaveDlgIMG_.Save(LSaveDlgDIS_, ImageFormat.Gif)
+                    Case Localizer.GetString(-1204994327) : LSaveDlgIMG_.Save(LSaveDlgDIS_, ImageFormat.Icon)
+                    Case Localizer.GetString(-1204994331) : LSaveDlgIMG_.Save(LSaveDlgDIS_, ImageFormat.Jpeg)
+                    Case Localizer.GetString(-1204994350)
+                        ' An unrotated image is written as is. A rotated one has filled corners,
+                        ' which can be keyed out once it is in 32bpp ARGB.
+                        If AppState.RotationAngle = 0 Then
+                            LSaveDlgIMG_.Save(LSaveDlgDIS_, ImageFormat.Png)
+                        Else
+                            Dim newRect As New Rectangle(0, 0, LSaveDlgIMG_.Width, LSaveDlgIMG_.Height)
+                            Dim e_LFilter As System.Drawing.Bitmap = LSaveDlgIMG_.Clone(newRect, System.Drawing.Imaging.PixelFormat.Format32bppArgb)
+                            ' Every pixel matching the empty colour becomes transparent, including
+                            ' any inside the picture itself.
+                            If AppState.BackgroundSettings.MakeTransparent = True Then e_LFilter.MakeTransparent(Color.FromArgb(AppState.BackgroundSettings.EmptyColorR, AppState.BackgroundSettings.EmptyColorG, AppState.BackgroundSettings.EmptyColorB))
+                            e_LFilter.Save(LSaveDlgDIS_, ImageFormat.Png) : e_LFilter.Dispose()
+                        End If
+                    Case Localizer.GetString(-1204994353) : LSaveDlgIMG_.Save(LSaveDlgDIS_, ImageFormat.Tiff)
+                    Case Localizer.GetString(-1204994373) : LSaveDlgIMG_.Save(LSaveDlgDIS_, ImageFormat.Wmf)
+                    ' Any other extension writes nothing. An unsupported one beeps and lists the
+                    ' supported extensions.
+                    Case Else
+                        If Not AppState.SupportedExtensions.Contains(LSavePathExt) Then
+                            Beep()
+                            Dim LErr_FileTypeNotSupported As String = Localizer.GetString(-1204953655) & LSavePathExt & Localizer.GetString(-1204953721)
+                            For Each FTSupported As String In AppState.SupportedExtensions
+                                LErr_FileTypeNotSupported = LErr_FileTypeNotSupported & FTSupported & Localizer.GetString(-1204988899)
+                            Next
+                            MessageBox.Show(LErr_FileTypeNotSupported, Localizer.GetString(-1204988801), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                        End If
+                End Select
+                LSaveDlgIMG_.Dispose()
+                ' The folder of the final path, after any switch to PNG, becomes the next starting
+                ' folder.
+                My.Settings.DefaultSaveDirectory = Path.GetDirectoryName(LSaveDlgDIS_) : My.Settings.Save() : LSaveDlgIMG_.Dispose()
+
+                Cursor = Cursors.Default
+            End If
+        Catch
+            Cursor = Cursors.Default
+        End Try
+SaveExit:
+        If My.Settings.PinnedToTop Then NativeMethods.SetTopMost(CLng(Me.Handle), True)
+        AppState.FlushMemory()
+    End Sub
+    Private Sub ExportDngPreview(ByVal fileOpen As String)
+        Dim readSettings As New MagickReadSettings()
+        ' Camera white balance is used and auto-brightness is off, so the preview keeps the
+        ' camera's own exposure.
+        Dim lDNGReadDefines As ImageMagick.Formats.DngReadDefines = New ImageMagick.Formats.DngReadDefines With {
+            .UseCameraWhitebalance = True,
+            .UseAutoWhitebalance = True,
+            .DisableAutoBrightness = True
+        }
+        readSettings.Defines = lDNGReadDefines
+        Using image As New MagickImage(AppState.CurrentFilePath, readSettings)
+            ' Set the image quality value to 100 when writing the thumbnail
+            ' and write it without compression
+            image.Quality = 100
+            image.Settings.Compression = CompressionMethod.NoCompression
+            ' The Thumbnail format writes the embedded preview rather than the developed raw data.
+            image.Format = MagickFormat.Thumbnail
+            Using m As New MemoryStream()
+                image.Write(Localizer.GetString(-1204954053))
+            End Using
+        End Using
+    End Sub
+
+#End Region
+
+
+#Region "!!!STARTUP PIN FORM!!!"
+
+    Private hasBusyImage As Boolean
+    ''' <summary>
+    ''' Pin Form To Top 
+    ''' </summary>
+    Private Sub SetBusyState(ByVal ggState_ As Boolean)
+        ' Pinning hides the busy image if it is shown and remembers that. Releasing relaunches the
+        ' viewer only in that case.
+        If ggState_ = True Then
+            hasBusyImage = AppState.IsBusyImageVisible()
+            If hasBusyImage = True Then AppState.HideBusyImage()
+            GetToolButtonSlot14().Image = IconResources.PinnedIcon
+
+            ' Topmost is set briefly and cleared again to raise the window without leaving it
+            ' pinned.
+            NativeMethods.SetTopMost(Me.Handle.ToInt64(), True) : BringToFront() : Application.DoEvents()
+            NativeMethods.SetTopMost(Me.Handle.ToInt64(), False)
+        ElseIf ggState_ = False Then
+            If hasBusyImage = True Then LaunchViewer(LaunchMode.Normal)
+            ApplyPinnedState()
+        End If
+    End Sub
+
+#End Region
+
+
+#Region "SpecialPurposeCall"
+
+    Private Sub PanStart(sender As Object, e As MouseEventArgs)
+        If e.Button = MouseButtons.Middle Then
+            Dim LSet_ToolMode_ As AppState.ToolMode = AppState.CurrentToolMode
+            ' A middle click switches to Awo mode until the button is released or the spinner
+            ' timer fires. The previous mode is then restored.
+            isWaiting = True : AppState.CurrentToolMode = AppState.ToolMode.Awo : LayoutViewPanels()
+            ' DoEvents inside the loop lets the mouse-up or timer tick arrive and clear isWaiting.
+            ' The 20 ms sleep keeps the loop from spinning the CPU.
+            Do While isWaiting = True : System.Threading.Thread.Sleep(20) : Application.DoEvents() : Loop
+            isWaiting = False : AppState.CurrentToolMode = LSet_ToolMode_ : LayoutViewPanels()
+        Else
+            ' While a pan or fit lock is held, clicks record dragPoints(1) and (2) in image
+            ' coordinates instead of panning.
+            If panLockCount > 0 OrElse fitLockCount > 0 Then
+                isPanActive = False : dragPoints(1) = New Point(e.Location.X - imageOffset.X, e.Location.Y - imageOffset.Y)
+            Else
+                ' dragStart is stored relative to the offset so the grabbed pixel stays under the
+                ' cursor. With offset (10,0) and a click at (50,50), dragStart is (40,50). Moving
+                ' to (70,60) gives offset (30,10).
+                isPanActive = True : dragStart = New Point(e.Location.X - imageOffset.X, e.Location.Y - imageOffset.Y) : Cursor = Cursors.Hand
+            End If
+        End If
+    End Sub
+    Private Sub PanEnd(sender As Object, e As MouseEventArgs)
+        isPanActive = False : isWaiting = False
+        If panLockCount > 0 OrElse fitLockCount > 0 Then
+            dragPoints(2) = New Point(e.Location.X - imageOffset.X, e.Location.Y - imageOffset.Y)
+        Else
+            Cursor = Cursors.Default
+        End If
+    End Sub
+    Private Sub OnSpinnerTick(sender As Object, e As EventArgs)
+        isWaiting = False
+    End Sub
+    Private Sub PanImage(sender As Object, e As MouseEventArgs)
+        If isPanDisabled = True Then Exit Sub
+        Try
+            If panLockCount > 0 OrElse fitLockCount > 0 Then
+                isPanActive = False : Exit Sub
+            End If
+            If isPanActive = True Then
+                imageOffset = New Point(e.Location.X - dragStart.X, e.Location.Y - dragStart.Y)
+                GetMainPictureBox().Invalidate()
+            End If
+        Catch
+        End Try
+    End Sub
+    Private Sub PaintCanvas(sender As Object, e As PaintEventArgs)
+        If isPaintSuspended = False Then
+            e.Graphics.DrawImage(AppState.CanvasImage, imageOffset) : RefreshActiveView()
+        End If
+    End Sub
+    Private Sub RefreshActiveView()
+        Select Case AppState.CurrentToolMode
+            Case AppState.ToolMode.Ruler : GetRulerPictureBox().Invalidate()
+            Case AppState.ToolMode.GridMaster : GetGridPictureBox().Invalidate()
+            Case AppState.ToolMode.Awo : GetMainPictureBox().Invalidate()
+            Case AppState.ToolMode.SetHorVertRect
+        End Select : AppState.FlushMemory()
+    End Sub
+    Private Sub PaintPreview(sender As Object, e As PaintEventArgs)
+        ' The fast path draws directly when neither rotated nor zoomed.
+        If AppState.ZoomFactor = 1 AndAlso AppState.RotationAngle = 0 Then
+            e.Graphics.DrawImage(AppState.DisplayImage, imageOffset) : Exit Sub
+        End If
+        Dim mImageSRC_Bitmap As New Bitmap(RotateImage(AppState.DisplayImage, AppState.RotationAngle))
+        ' Zoom scales the rotated size, rounded: 800x600 at 0.5 becomes 400x300.
+        If AppState.ZoomFactor <> 1 Then mImageSRC_Bitmap = New Bitmap(mImageSRC_Bitmap, Convert.ToInt32(mImageSRC_Bitmap.Width * (AppState.ZoomFactor)), Convert.ToInt32(mImageSRC_Bitmap.Height * (AppState.ZoomFactor)))
+        e.Graphics.DrawImage(mImageSRC_Bitmap, imageOffset) : mImageSRC_Bitmap.Dispose() : AppState.FlushMemory()
+    End Sub
+#End Region
+
+
+#Region "SplitContainer1"
+
+    Private Sub OnSplitterMoved(sender As Object, e As SplitterEventArgs)
+        ' Static keeps the previous state across calls. Both enums use 0 to 2 for Normal,
+        ' Minimized and Maximized, so the cast keeps the meaning.
+        Static lastWindowState As System.Windows.WindowState = System.Windows.WindowState.Maximized
+        ' A change from normal to maximized sets the guard, so the resulting splitter move is not
+        ' treated as a drag.
+        If Me.WindowState = FormWindowState.Maximized Then If lastWindowState = System.Windows.WindowState.Normal Then isLayoutUpdating = True
+        lastWindowState = CType(Me.WindowState, System.Windows.WindowState)
+        If isLayoutUpdating = False Then
+            isLayoutUpdating = True
+            ' A width of 30 or more snaps to expandedPanelWidth, and 25 or less snaps to 25.
+            ' Widths of 26 to 29 are left alone.
+            If GetMainSplitContainer().Panel1.Width >= 30 Then
+                GetMainSplitContainer().SplitterDistance = expandedPanelWidth : SetPanelCollapsed(True, False)
+            ElseIf GetMainSplitContainer().Panel1.Width <= 25 Then
+                GetMainSplitContainer().SplitterDistance = 25 : SetPanelCollapsed(False, False)
+            End If
+            isLayoutUpdating = False
+        End If
+    End Sub
+    Private Sub SetPanelCollapsed(ByVal ggState_ As Boolean, ToggleSPCNT01_ByForce_ As Boolean)
+        ' The guard stops SplitterDistance changes made here from re-running the snapping in
+        ' OnSplitterMoved.
+        isLayoutUpdating = True
+
+        If ggState_ = True Then
+            If ToggleSPCNT01_ByForce_ = True OrElse isPanelCollapsed = False Then
+                isPanelCollapsed = True : GetMainSplitContainer().SplitterDistance = expandedPanelWidth
+                For Each LDropDownButton As ToolStripItem In GetMainToolStrip().Items
+                    LDropDownButton.DisplayStyle = ToolStripItemDisplayStyle.ImageAndText
+                Next
+            End If
+        Else
+            If ToggleSPCNT01_ByForce_ = True OrElse isPanelCollapsed = True Then
+                isPanelCollapsed = False
+                GetMainSplitContainer().SplitterDistance = 25
+
+                If AppState.CurrentToolMode = AppState.ToolMode.GridMaster OrElse AppState.CurrentToolMode = AppState.ToolMode.SetHorVertRect Then
+                    ' The picture boxes grow by the width the panel gave up: with
+                    ' expandedPanelWidth 225, that is 200 in grid modes and 100 otherwise.
+                    GetMainPictureBox().Width = GetMainPictureBox().Width + ((expandedPanelWidth) - 25) : GetGridPictureBox().Width = GetMainPictureBox().Width + ((expandedPanelWidth) - 25)
+                Else
+                    GetMainPictureBox().Width = CInt(GetMainPictureBox().Width + (((expandedPanelWidth) - 25) / 2)) : GetRulerPictureBox().Width = CInt(GetMainPictureBox().Width + (((expandedPanelWidth) - 25) / 2))
+                End If
+
+                For Each LDropDownButton As ToolStripItem In GetMainToolStrip().Items : LDropDownButton.DisplayStyle = ToolStripItemDisplayStyle.Image : Next
+            End If
+        End If
+
+        isLayoutUpdating = False
+
+    End Sub
+
+    Private Sub OnPanelTimer(sender As Object, e As EventArgs)
+        isSplitterBusy = False
+    End Sub
+
+#End Region
+
+
+#Region "GO_FIT_ADV_ORI_CANVAS_DISPLAY"
+
+    ''' <summary>
+    ''' Rebuilds CanvasImage from DisplayImage and reapplies each kept setting. A setting not kept
+    ''' is reset to its neutral value.
+    ''' </summary>
+    Private Sub ApplyEffects(ByVal ggGridType_ As RefreshFlags)
+        Cursor = Cursors.WaitCursor
+        Try
+
+            If panLockCount > 0 OrElse fitLockCount > 0 Then Exit Sub
+
+            ' Every pass starts from a fresh copy, so effects are never stacked on a previous
+            ' result.
+            Dim LtmpBM0 As New Bitmap(AppState.DisplayImage) : AppState.CanvasImage = LtmpBM0
+
+            ' Both flips are done in one call when both are kept and set.
+            If ggGridType_.KeepHFlip AndAlso AppState.IsHFlipped AndAlso ggGridType_.KeepVFlip AndAlso AppState.IsVFlipped Then
+                FlipBoth()
+            Else
+                If ggGridType_.KeepHFlip AndAlso AppState.IsHFlipped Then FlipHorizontal()
+                If ggGridType_.KeepVFlip AndAlso AppState.IsVFlipped Then FlipVertical()
+            End If
+
+            ' Enlargement is applied before the filters and rotation. Reduction is applied after
+            ' them.
+            If AppState.ZoomFactor >= 1 Then
+                If ggGridType_.KeepZoom = True Then
+                    If AppState.ZoomFactor <> 1 Then ApplyZoom(AppState.ZoomFactor, ZoomMode.Normal)
+                Else
+                    AppState.ZoomFactor = 1
+                End If
+            End If
+
+            If ggGridType_.KeepContrastAmount OrElse ggGridType_.KeepGammaAmount OrElse ggGridType_.KeepContrastThreshold Then
+                ' Tonal work runs only if a value differs from neutral (0, 1, 1). Values not kept
+                ' are reset before applying.
+                If AppState.ContrastAmount <> 0 OrElse AppState.GammaAmount <> 1 OrElse AppState.ContrastThreshold <> 1 Then
+                    If ggGridType_.KeepContrastAmount = False Then AppState.ContrastAmount = 0
+                    If ggGridType_.KeepGammaAmount = False Then AppState.GammaAmount = 1
+                    If ggGridType_.KeepContrastThreshold = False Then AppState.ContrastThreshold = 1
+                    ApplyTonal(AppState.ContrastAmount, AppState.GammaAmount)
+                End If
+            End If
+            If ggGridType_.KeepManualThreshold = True Then
+                ' 0.5 is the neutral threshold and is skipped.
+                If AppState.ManualThreshold <> 0.5F Then ApplyManualThreshold(AppState.ManualThreshold, ZoomMode.Normal)
+            Else
+                AppState.ManualThreshold = 0.5F
+            End If
+            If ggGridType_.KeepTonal AndAlso AppState.TonalEnabled Then
+                ApplyTonalFilter()
+            End If
+            If ggGridType_.KeepContrastCurve AndAlso AppState.ContrastCurveEnabled Then
+                ApplyContrastCurve()
+            End If
+            If ggGridType_.DoRefreshPreview = True Then
+                RefreshPreview()
+            End If
+            If ggGridType_.KeepRotation = True Then
+                ' A zero angle is skipped.
+                If AppState.RotationAngle <> 0 Then ApplyRotation(AppState.RotationAngle, ZoomMode.Normal)
+            Else
+                AppState.RotationAngle = 0
+            End If
+            If AppState.ZoomFactor < 1 Then
+                If ggGridType_.KeepZoom = True Then
+                    If AppState.ZoomFactor <> 1 Then ApplyZoom(AppState.ZoomFactor, ZoomMode.Normal)
+                Else
+                    AppState.ZoomFactor = 1
+                End If
+            End If
+            Application.DoEvents()
+            If ggGridType_.InvalidateCanvas = True Then
+                GetMainPictureBox().Invalidate()
+            End If
+            Application.DoEvents() : AppState.FlushMemory()
+        Catch
+        End Try
+        Cursor = Cursors.Default
+    End Sub
+
+#End Region
+
+
+#Region "Adjust Offset on Horizontal and Vertical"
+
+    Private Sub ExpandCanvasForRotation()
+        ' The side is the diagonal plus one, so the image fits at any angle. A 300x400 image gives
+        ' 501.
+        Dim squareWidth As Integer = CInt(Math.Sqrt((AppState.DisplayImage.Width ^ 2) + (AppState.DisplayImage.Height ^ 2))) + 1
+        ' The offset is how far the image sits inside the square. For 300x400 this is (-100,-50),
+        ' because CInt(250.5) rounds to 250.
+        AppState.RotationOffset = New Point((-1 * ((CInt(squareWidth / 2)) - CInt(AppState.DisplayImage.Width / 2))), (-1 * ((CInt(squareWidth / 2)) - CInt(AppState.DisplayImage.Height / 2))))
+        Dim resized As New Bitmap(squareWidth, squareWidth, System.Drawing.Imaging.PixelFormat.Format32bppArgb)
+        Dim SourceRect As New Rectangle(0, 0, AppState.DisplayImage.Width, AppState.DisplayImage.Height)
+        Dim DestionationRect As New Rectangle(CInt(squareWidth / 2) - (CInt(AppState.DisplayImage.Width / 2)), CInt(squareWidth / 2) - (CInt(AppState.DisplayImage.Height / 2)), AppState.DisplayImage.Width, AppState.DisplayImage.Height)
+
+        AppState.FlushMemory()
+
+        Using newCanvasAfterSquaring As Graphics = Graphics.FromImage(resized)
+            ' Areas outside the image take EmptyColor. The PNG save can later key out that colour.
+            newCanvasAfterSquaring.Clear(AppState.EmptyColor)
+            newCanvasAfterSquaring.DrawImage(AppState.DisplayImage, DestionationRect, SourceRect, GraphicsUnit.Pixel)
+        End Using
+
+        AppState.FlushMemory()
+
+        AppState.DisplayImage = New Bitmap(resized) : resized.Dispose() : AppState.FlushMemory()
+    End Sub
+
+#End Region
+
+
+    Private Function CropToOriginal() As Image
+        Dim LFileExt As System.Drawing.Imaging.PixelFormat = AppState.DisplayImage.PixelFormat
+
+        ' The frame rectangle is cloned from the canvas in DisplayImage's pixel format. The caller
+        ' owns the returned bitmap.
+        Dim LBMlayerImage_ As New Bitmap(AppState.CanvasImage) : Dim nLBMframeXXXRect_ As Rectangle = AppState.GetFrameRect(LBMlayerImage_) : Dim noLayerClip_ As Bitmap = AppState.CanvasImage.Clone(nLBMframeXXXRect_, LFileExt)
+        Dim e_LFilter As New Bitmap(noLayerClip_) : noLayerClip_.Dispose() : AppState.FlushMemory() : Return e_LFilter
+    End Function
+
+
+#Region "Reporting To StatusStrip"
+    Private Sub UpdateStatusLabels()
+        ' The whole status update is skipped while SuppressStatusUpdate is set.
+        If AppState.SuppressStatusUpdate Then Exit Sub
+        ''TRANSFORM_PROGRESS
+        If AppState.IsHFlipped Then
+            If AppState.IsVFlipped Then GetFlipStatusLabel().Text = Localizer.GetString(-1204954090) Else GetFlipStatusLabel().Text = Localizer.GetString(-1204953885)
+        Else
+            If AppState.IsVFlipped Then GetFlipStatusLabel().Text = Localizer.GetString(-1204953905) Else GetFlipStatusLabel().Text = Localizer.GetString(-1204953931)
+        End If
+        ''UPDATE_STATUSBAR_MAINFOMR
+        GetStatusLabelSlot1().Text = Localizer.GetString(-1204953958) & ((-1 * CInt(AppState.RotationAngle * 100.0F)) / 100).ToString(Localizer.GetString(-1204990536)) & Chr(186)
+        GetStatusLabelSlot3().Text = Localizer.GetString(-1204953976) & CInt(AppState.ZoomFactor * 100.0F) & Localizer.GetString(-1204953980)
+        GetTonalStatusLabel().Text = CStr(IIf(AppState.TonalEnabled, Localizer.GetString(-1204954253), Localizer.GetString(-1204954268)))
+        ' Maps contrast -1..1 to 0..100. An amount of 0 shows 50.
+        GetStatusLabelSlot5().Text = Localizer.GetString(-1204954295) & ((AppState.ContrastAmount * 100.0F + 100.0F) / 2.0F).ToString(Localizer.GetString(-1204990536)) & Localizer.GetString(-1204953980)
+        ' Gamma is shown as a share of 3. A gamma of 1 shows about 33.3.
+        GetStatusLabelSlot7().Text = Localizer.GetString(-1204954305) & (AppState.GammaAmount / 3.0F * 100.0F).ToString(Localizer.GetString(-1204990536)) & Localizer.GetString(-1204953980)
+        ' Maps the threshold 0.01..6.99 to 0..100. A threshold of 1 shows about 14.2.
+        GetStatusLabelSlot8().Text = Localizer.GetString(-1204954321) & ((AppState.ContrastThreshold - 0.01) / 6.98 * 100).ToString(Localizer.GetString(-1204990536)) & Localizer.GetString(-1204953980)
+        GetStatusLabelSlot11().Text = Localizer.GetString(-1204954342) & (AppState.ManualThreshold * 100.0F).ToString(Localizer.GetString(-1204990536)) & Localizer.GetString(-1204954360)
+        GetCurveStatusLabel().Text = CStr(IIf(AppState.ContrastCurveEnabled, Localizer.GetString(-1204954368), Localizer.GetString(-1204954124)))
+
+        Dim LChannelText As String
+        Dim LToolStripMenuItem10_Count_ As Integer : LToolStripMenuItem10_Count_ = 0
+        ' Channels are indexed from 1 to ChannelCount. The cases below cover counts from 0 to 5.
+        For LToolStripMenuItem10_X_ As Integer = 1 To AppState.ChannelCount
+            If AppState.ChannelOutputs(LToolStripMenuItem10_X_) <> Localizer.GetString(-1204989001) Then LToolStripMenuItem10_Count_ += 1
+        Next
+        Select Case LToolStripMenuItem10_Count_
+            Case 0 : LChannelText = Localizer.GetString(-1204954152)
+            Case 1 : LChannelText = Localizer.GetString(-1204954172)
+            Case 2 : LChannelText = Localizer.GetString(-1204954207)
+            Case 3 : LChannelText = Localizer.GetString(-1204954228)
+            Case 4 : LChannelText = Localizer.GetString(-1204954515)
+            Case 5 : LChannelText = Localizer.GetString(-1204954545)
+        End Select
+        GetChannelStatusLabel().Text = LChannelText
+
+    End Sub
+#End Region
+
+
+End Class
