@@ -1,4 +1,3 @@
-<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial NotInheritable Class MainForm
     Inherits System.Windows.Forms.Form
     Implements System.Windows.Forms.IMessageFilter
@@ -10,13 +9,13 @@ Partial NotInheritable Class MainForm
     End Sub
 
     Private Sub ToolButtonSlot7_MouseDown(sender As Object, e As MouseEventArgs) Handles ToolButtonSlot7.MouseDown
-        byz(e, False, False, False)
+        SetViewMode(e, False, False, False)
     End Sub
 
     Private Sub ToolButtonSlot8_MouseEnter(sender As Object, e As EventArgs) Handles ToolButtonSlot8.MouseEnter
-        bwk = True
+        isSelectCursorSet = True
         If panLockCount > 0 Then
-            Me.Cursor = bwj
+            Me.Cursor = selectCursor
         End If
     End Sub
 

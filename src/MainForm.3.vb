@@ -10,7 +10,7 @@ Partial Public NotInheritable Class MainForm
 
 #Region "Private Methods"
 
-    Private Sub RunSettingsDialog()
+    Private Sub RunSettingsDialog() Handles ConfigButton.Click
 
         Try
             SetBusyState(True)
@@ -19,7 +19,7 @@ Partial Public NotInheritable Class MainForm
             Dim previousMode As AppState.ToolMode = AppState.CurrentToolMode
             ' The topmost flag is dropped before hiding so the settings dialog isn't covered, and
             ' it is set again only after ApplySettings.
-            If AppConfig.Current.PinnedToTop = True Then NativeMethods.SetTopMost(CLng(Handle), False)
+            If My.Settings.PinnedToTop = True Then NativeMethods.SetTopMost(CLng(Handle), False)
 
             Hide()
             AppState.SettingsLocation = Location ' Set location of settings panel to current location
@@ -33,7 +33,7 @@ Partial Public NotInheritable Class MainForm
             Show()
             settingsForm.Dispose()
             AppState.ApplySettings()
-            If AppConfig.Current.PinnedToTop = True Then NativeMethods.SetTopMost(CLng(Handle), True)
+            If My.Settings.PinnedToTop = True Then NativeMethods.SetTopMost(CLng(Handle), True)
 
             Application.DoEvents()
 
@@ -78,7 +78,7 @@ Partial Public NotInheritable Class MainForm
         For nextIndex = 1 To AppState.FolderCount
             ' Only slots whose stored location is at or before the origin on both axes are resized
             ' and moved.
-            If slotLocations(nextIndex).X <= 0 AndAlso slotLocations(nextIndex).Y <= 0 Then
+            If slotPositions(nextIndex).X <= 0 AndAlso slotPositions(nextIndex).Y <= 0 Then
                 ' The slot is centred on the settings button's vertical middle, clamped at 0, and
                 ' moves left by nextIndex - 1 pixels each time this runs.
                 itemSlots(nextIndex).Location = New Point(itemSlots(nextIndex).Location.X - (nextIndex - 1), Math.Max(formOffset + CInt(GetSettingsButton().Height / 2) - CInt(itemSlots(nextIndex).Height / 2), 0))
@@ -309,10 +309,10 @@ Partial Public NotInheritable Class MainForm
         If tree.SelectedNode Is Nothing Then Exit Sub
         If tree.SelectedNode.Tag = AppState.NewFolderTag Then Exit Sub
 
-        AppConfig.Current.EffectsProfileName = AppState.GetProfileName(CStr(tree.SelectedNode.Tag))
+        My.Settings.EffectsProfileName = AppState.GetProfileName(CStr(tree.SelectedNode.Tag))
 
         ' Save the settings.
-        AppConfig.Current.Save()
+        My.Settings.Save()
 
         ' Visibility is read before the dialog, which hides and shows the form.
         Dim slotVisible As Boolean = itemSlots(1).Visible
@@ -378,7 +378,7 @@ Partial Public NotInheritable Class MainForm
 
     End Sub
 
-    Private Sub OnHoldCapture(ByVal sender As Object, ByVal e As MouseEventArgs)
+    Private Sub OnHoldCapture(ByVal sender As Object, ByVal e As MouseEventArgs) Handles ConfigButton.MouseDown
 
         Dim waitTimer As New Stopwatch()
         waitTimer.Reset()
@@ -400,10 +400,10 @@ Partial Public NotInheritable Class MainForm
             ' The offset is zeroed only while the canvas is expanded, then restored from
             ' SavedOffset.
             imageOffset = New Point(0, 0)
-            AppState.WorkingBitmap = New Bitmap(AppState.SourceBitmap)
+            AppState.DisplayImage = New Bitmap(AppState.SourceBitmap)
 
             ExpandCanvasForRotation()
-            imageOffset = AppState.SavedOffset
+            imageOffset = AppState.RotationOffset
             ResetImageAdjustments()
             ApplyEffects(fullRefresh)
             Beep()
@@ -414,15 +414,15 @@ Partial Public NotInheritable Class MainForm
 
     Private Sub ResetImageAdjustments()
 
-        AppState.FlipHorizontal = False
-        AppState.FlipVertical = False
+        AppState.IsHFlipped = False
+        AppState.IsVFlipped = False
 
-        AppState.BlendAmount = 0
+        AppState.ContrastAmount = 0
         AppState.Brightness = 1
-        AppState.Contrast = 1
-        AppState.Gamma = AppState.DefaultGamma
+        AppState.ContrastThreshold = 1
+        AppState.GammaAmount = AppState.DefaultGamma
         AppState.Saturation = AppState.DefaultSaturation
-        AppState.Threshold = 0.5!
+        AppState.ManualThreshold = 0.5!
         AppState.RotationAngle = 0
         AppState.EffectLevel = 1
         ' The image is redrawn once, after all values are reset.
@@ -511,22 +511,22 @@ Partial Public NotInheritable Class MainForm
                 GetMagnifyPictureBox().Visible = True
                 ' The magnifier gets its own copy, so later changes to WorkingBitmap appear only
                 ' after the next layout.
-                GetMagnifyPictureBox().Image = New Bitmap(AppState.WorkingBitmap)
+                GetMagnifyPictureBox().Image = New Bitmap(AppState.DisplayImage)
                 GetMagnifyPictureBox().Size = newSize
         End Select
 
         GetMainPictureBox().Invalidate()
     End Sub
 
-    Private Sub OnPinClick(ByVal sender As Object, ByVal e As MouseEventArgs)
+    Private Sub OnPinClick(ByVal sender As Object, ByVal e As MouseEventArgs) Handles ToolButtonSlot14.MouseDown
 
         ' DoEvents in ApplyPinnedState can deliver another click, and this flag keeps the toggle
         ' from running twice.
         If isPinBusy Then Exit Sub
 
         isPinBusy = True
-        AppConfig.Current.PinnedToTop = Not AppConfig.Current.PinnedToTop
-        AppConfig.Current.Save()
+        My.Settings.PinnedToTop = Not My.Settings.PinnedToTop
+        My.Settings.Save()
         ApplyPinnedState()
         isPinBusy = False
 
@@ -534,7 +534,7 @@ Partial Public NotInheritable Class MainForm
 
     Private Sub ApplyPinnedState()
 
-        If AppConfig.Current.PinnedToTop Then
+        If My.Settings.PinnedToTop Then
             GetToolButtonSlot14().Image = IconResources.PinToTopPressed()
             NativeMethods.SetTopMost(Me.Handle.ToInt64, True)
             BringToFront()
@@ -671,7 +671,7 @@ Partial Public NotInheritable Class MainForm
 
     End Sub
 
-    Private Sub OnEditorClick(ByVal sender As Object, ByVal e As MouseEventArgs)
+    Private Sub OnEditorClick(ByVal sender As Object, ByVal e As MouseEventArgs) Handles ToolButtonSlot4.MouseDown
 
         StartEditor(e, False, False, False)
 
@@ -697,7 +697,7 @@ Partial Public NotInheritable Class MainForm
 
     End Sub
 
-    Private Sub OnCopyClick(ByVal sender As Object, ByVal e As MouseEventArgs)
+    Private Sub OnCopyClick(ByVal sender As Object, ByVal e As MouseEventArgs) Handles ToolButtonSlot11.MouseDown
 
         ' With the effect level at 0, the displayed bitmap goes to the clipboard unchanged.
         If AppState.EffectLevel = 0 Then

@@ -9,7 +9,7 @@ Partial Public NotInheritable Class MainForm
 
 #Region "SAVE_EXPORT"
 
-    Private Sub SaveImageClick(sender As Object, e As MouseEventArgs)
+    Private Sub SaveImageClick(sender As Object, e As MouseEventArgs) Handles ToolButtonSlot12.MouseDown
         ' Topmost is dropped while the dialogs are open so they are not hidden behind the pinned
         ' window. It is restored at SaveExit on every path.
         If My.Settings.PinnedToTop Then NativeMethods.SetTopMost(CLng(Me.Handle), False)
@@ -205,7 +205,7 @@ SaveExit:
 
 #Region "SpecialPurposeCall"
 
-    Private Sub PanStart(sender As Object, e As MouseEventArgs)
+    Private Sub PanStart(sender As Object, e As MouseEventArgs) Handles MainPictureBox.MouseDown
         If e.Button = MouseButtons.Middle Then
             Dim LSet_ToolMode_ As AppState.ToolMode = AppState.CurrentToolMode
             ' A middle click switches to Awo mode until the button is released or the spinner
@@ -228,7 +228,7 @@ SaveExit:
             End If
         End If
     End Sub
-    Private Sub PanEnd(sender As Object, e As MouseEventArgs)
+    Private Sub PanEnd(sender As Object, e As MouseEventArgs) Handles MainPictureBox.MouseUp
         isPanActive = False : isWaiting = False
         If panLockCount > 0 OrElse fitLockCount > 0 Then
             dragPoints(2) = New Point(e.Location.X - imageOffset.X, e.Location.Y - imageOffset.Y)
@@ -239,7 +239,7 @@ SaveExit:
     Private Sub OnSpinnerTick(sender As Object, e As EventArgs)
         isWaiting = False
     End Sub
-    Private Sub PanImage(sender As Object, e As MouseEventArgs)
+    Private Sub PanImage(sender As Object, e As MouseEventArgs) Handles MainPictureBox.MouseMove
         If isPanDisabled = True Then Exit Sub
         Try
             If panLockCount > 0 OrElse fitLockCount > 0 Then
@@ -252,7 +252,7 @@ SaveExit:
         Catch
         End Try
     End Sub
-    Private Sub PaintCanvas(sender As Object, e As PaintEventArgs)
+    Private Sub PaintCanvas(sender As Object, e As PaintEventArgs) Handles MainPictureBox.Paint
         If isPaintSuspended = False Then
             e.Graphics.DrawImage(AppState.CanvasImage, imageOffset) : RefreshActiveView()
         End If
@@ -265,7 +265,7 @@ SaveExit:
             Case AppState.ToolMode.SetHorVertRect
         End Select : AppState.FlushMemory()
     End Sub
-    Private Sub PaintPreview(sender As Object, e As PaintEventArgs)
+    Private Sub PaintPreview(sender As Object, e As PaintEventArgs) Handles BigPictureBox.Paint, ThumbViewPictureBox.Paint
         ' The fast path draws directly when neither rotated nor zoomed.
         If AppState.ZoomFactor = 1 AndAlso AppState.RotationAngle = 0 Then
             e.Graphics.DrawImage(AppState.DisplayImage, imageOffset) : Exit Sub
@@ -280,7 +280,7 @@ SaveExit:
 
 #Region "SplitContainer1"
 
-    Private Sub OnSplitterMoved(sender As Object, e As SplitterEventArgs)
+    Private Sub OnSplitterMoved(sender As Object, e As SplitterEventArgs) Handles MainSplitContainer.SplitterMoved
         ' Static keeps the previous state across calls. Both enums use 0 to 2 for Normal,
         ' Minimized and Maximized, so the cast keeps the meaning.
         Static lastWindowState As System.Windows.WindowState = System.Windows.WindowState.Maximized

@@ -57,6 +57,7 @@ Partial NotInheritable Class MainForm
     Me.ToolButtonSlot14 = New System.Windows.Forms.ToolStripButton()
     Me.SeparatorSlot5 = New System.Windows.Forms.ToolStripSeparator()
     Me.ToolButtonSlot13 = New System.Windows.Forms.ToolStripButton()
+    Me.ToolButtonSlot4 = New System.Windows.Forms.ToolStripButton()
     Me.BigThumbButton = New System.Windows.Forms.ToolStripButton()
     Me.SeparatorSlot6 = New System.Windows.Forms.ToolStripSeparator()
     Me.ToolButtonSlot11 = New System.Windows.Forms.ToolStripButton()
@@ -67,6 +68,8 @@ Partial NotInheritable Class MainForm
     Me.MainImagePictureBox = New System.Windows.Forms.PictureBox()
     Me.ThumbViewPictureBox = New System.Windows.Forms.PictureBox()
     Me.BigPictureBox = New System.Windows.Forms.PictureBox()
+    Me.RulerPictureBox = New System.Windows.Forms.PictureBox()
+    Me.GridPictureBox = New System.Windows.Forms.PictureBox()
     Me.MainTimer = New System.Windows.Forms.Timer(Me.components)
     CType(Me.MainPictureBox, System.ComponentModel.ISupportInitialize).BeginInit()
     Me.StatusBar.SuspendLayout()
@@ -247,7 +250,7 @@ Partial NotInheritable Class MainForm
     '
     Me.MainToolStrip.Dock = System.Windows.Forms.DockStyle.Left
     Me.MainToolStrip.ImageScalingSize = New System.Drawing.Size(24, 24)
-    Me.MainToolStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.HomeButton, Me.ToolButtonSlot9, Me.ToolButtonSlot6, Me.NextFrameButton, Me.ToolButtonSlot7, Me.ToolButtonSlot8, Me.SeparatorSlot1, Me.FitButton, Me.ToolButtonSlot1, Me.ToolButtonSlot2, Me.ToolButtonSlot3, Me.ToolButtonSlot5, Me.RepeatButton, Me.SeparatorSlot2, Me.ConfigButton, Me.SeparatorSlot3, Me.ToolButtonSlot10, Me.SeparatorSlot4, Me.SlideshowButton, Me.ToolButtonSlot14, Me.SeparatorSlot5, Me.ToolButtonSlot13, Me.BigThumbButton, Me.SeparatorSlot6, Me.ToolButtonSlot11, Me.ToolButtonSlot12, Me.WidenSeparator, Me.WidenPanelButton})
+    Me.MainToolStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.HomeButton, Me.ToolButtonSlot9, Me.ToolButtonSlot6, Me.NextFrameButton, Me.ToolButtonSlot7, Me.ToolButtonSlot8, Me.SeparatorSlot1, Me.FitButton, Me.ToolButtonSlot1, Me.ToolButtonSlot2, Me.ToolButtonSlot3, Me.ToolButtonSlot5, Me.RepeatButton, Me.SeparatorSlot2, Me.ConfigButton, Me.SeparatorSlot3, Me.ToolButtonSlot10, Me.SeparatorSlot4, Me.SlideshowButton, Me.ToolButtonSlot14, Me.SeparatorSlot5, Me.ToolButtonSlot13, Me.ToolButtonSlot4, Me.BigThumbButton, Me.SeparatorSlot6, Me.ToolButtonSlot11, Me.ToolButtonSlot12, Me.WidenSeparator, Me.WidenPanelButton})
     Me.MainToolStrip.Location = New System.Drawing.Point(0, 0)
     Me.MainToolStrip.Name = "toolStrip1"
     Me.MainToolStrip.Size = New System.Drawing.Size(88, 551)
@@ -444,6 +447,13 @@ Partial NotInheritable Class MainForm
     Me.ToolButtonSlot13.Text = "Thumb"
     Me.ToolButtonSlot13.ToolTipText = "Thumb (Ctrl+T)"
     '
+    'ToolButtonSlot4
+    '
+    Me.ToolButtonSlot4.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+    Me.ToolButtonSlot4.Name = "Magnifier"
+    Me.ToolButtonSlot4.Size = New System.Drawing.Size(85, 20)
+    Me.ToolButtonSlot4.Text = "Magnifier"
+    '
     'BigThumbButton
     '
     Me.BigThumbButton.Image = CType(resources.GetObject("bj1.Image"), System.Drawing.Image)
@@ -466,7 +476,7 @@ Partial NotInheritable Class MainForm
     Me.ToolButtonSlot11.ImageTransparentColor = System.Drawing.Color.Magenta
     Me.ToolButtonSlot11.Name = "toolStripButton1"
     Me.ToolButtonSlot11.Size = New System.Drawing.Size(85, 20)
-    Me.ToolButtonSlot11.Text = "toolStripButton1"
+    Me.ToolButtonSlot11.Text = "Copy"
     '
     'ToolButtonSlot12
     '
@@ -475,7 +485,7 @@ Partial NotInheritable Class MainForm
     Me.ToolButtonSlot12.ImageTransparentColor = System.Drawing.Color.Magenta
     Me.ToolButtonSlot12.Name = "toolStripButton2"
     Me.ToolButtonSlot12.Size = New System.Drawing.Size(85, 20)
-    Me.ToolButtonSlot12.Text = "toolStripButton2"
+    Me.ToolButtonSlot12.Text = "Save"
     '
     'WidenSeparator
     '
@@ -501,6 +511,8 @@ Partial NotInheritable Class MainForm
     Me.MainPanel.AutoScroll = True
     Me.MainPanel.AutoScrollMargin = New System.Drawing.Size(10, 10)
     Me.MainPanel.AutoSize = True
+    Me.MainPanel.Controls.Add(Me.RulerPictureBox)
+    Me.MainPanel.Controls.Add(Me.GridPictureBox)
     Me.MainPanel.Controls.Add(Me.MainImagePictureBox)
     Me.MainPanel.Controls.Add(Me.ThumbViewPictureBox)
     Me.MainPanel.Controls.Add(Me.BigPictureBox)
@@ -542,6 +554,16 @@ Partial NotInheritable Class MainForm
     Me.BigPictureBox.Size = New System.Drawing.Size(525, 412)
     Me.BigPictureBox.TabIndex = 1
     Me.BigPictureBox.TabStop = False
+    '
+    'RulerPictureBox
+    '
+    Me.RulerPictureBox.Name = "picRuler"
+    Me.RulerPictureBox.Visible = False
+    '
+    'GridPictureBox
+    '
+    Me.GridPictureBox.Name = "picGrid"
+    Me.GridPictureBox.Visible = False
     '
     'MainForm
     '
@@ -629,5 +651,7 @@ End Sub
     Friend WithEvents MainImagePictureBox As System.Windows.Forms.PictureBox
     Friend WithEvents ThumbViewPictureBox As System.Windows.Forms.PictureBox
     Friend WithEvents BigPictureBox As System.Windows.Forms.PictureBox
+    Friend WithEvents RulerPictureBox As System.Windows.Forms.PictureBox
+    Friend WithEvents GridPictureBox As System.Windows.Forms.PictureBox
     Friend WithEvents MainTimer As System.Windows.Forms.Timer
 End Class

@@ -5,7 +5,6 @@ Imports System.Math
 Imports System.Reflection.Emit
 Imports System.Net.NetworkInformation
 
-<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public NotInheritable Class MainForm
     Inherits System.Windows.Forms.Form
     Implements IMessageFilter

@@ -1,0 +1,31 @@
+' Blank placeholder images for the tool strip's icons. The pressed pin is filled, so that the
+' pin state shows.
+Public NotInheritable Class IconResources
+
+    Public Shared Function bmy() As Image
+        Return New Bitmap(24, 24)
+    End Function
+
+    Public Shared Function bna() As Image
+        Return New Bitmap(24, 24)
+    End Function
+
+    Public Shared Function PinToTop() As Image
+        Return New Bitmap(24, 24)
+    End Function
+
+    Public Shared Function PinToTopPressed() As Image
+        Dim pressed As New Bitmap(24, 24)
+        Using g As Graphics = Graphics.FromImage(pressed)
+            g.Clear(SystemColors.ControlDarkDark)
+        End Using
+        Return pressed
+    End Function
+
+    Public Shared ReadOnly Property PinnedIcon As Image
+        Get
+            Return PinToTopPressed()
+        End Get
+    End Property
+
+End Class
