@@ -118,15 +118,19 @@ Public Module AppState
     End Sub
 
     ''' <summary>The pixels of the bitmap as 32bpp ARGB values, row after row.</summary>
-    Private Function ReadPixels(ByVal bitmap As Bitmap) As Integer()
+    Friend Function ReadPixels(ByVal bitmap As Bitmap) As Integer()
         Dim data As BitmapData = bitmap.LockBits(New Rectangle(0, 0, bitmap.Width, bitmap.Height), ImageLockMode.ReadOnly, PixelFormat.Format32bppArgb)
         Dim pixels(bitmap.Width * bitmap.Height - 1) As Integer
-        For y As Integer = 0 To bitmap.Height - 1
-            Marshal.Copy(data.Scan0 + y * data.Stride, pixels, y * bitmap.Width, bitmap.Width)
-        Next
+        Marshal.Copy(data.Scan0, pixels, 0, pixels.Length)
         bitmap.UnlockBits(data)
         Return pixels
     End Function
+
+    Friend Sub WritePixels(ByVal bitmap As Bitmap, ByVal pixels() As Integer)
+        Dim data As BitmapData = bitmap.LockBits(New Rectangle(0, 0, bitmap.Width, bitmap.Height), ImageLockMode.WriteOnly, PixelFormat.Format32bppArgb)
+        Marshal.Copy(pixels, 0, data.Scan0, pixels.Length)
+        bitmap.UnlockBits(data)
+    End Sub
 
     ''' <summary>The smallest rectangle that holds every pixel not of EmptyColor; the whole bitmap when there is none.</summary>
     Public Function GetFrameRect(ByVal bitmap As Bitmap) As Rectangle
@@ -250,9 +254,9 @@ Public Module AppState
     ''' <summary>The state follows the saved settings.</summary>
     Public Sub ApplySettings()
         AllowMultiSelect = My.Settings.AllowMultiSelect
-        BackgroundSettings.EmptyColorR = My.Settings.EmptyColor.R
-        BackgroundSettings.EmptyColorG = My.Settings.EmptyColor.G
-        BackgroundSettings.EmptyColorB = My.Settings.EmptyColor.B
+        BackgroundSettings.EmptyColorR = My.Settings.EmptyColorR
+        BackgroundSettings.EmptyColorG = My.Settings.EmptyColorG
+        BackgroundSettings.EmptyColorB = My.Settings.EmptyColorB
         BackgroundSettings.MakeTransparent = My.Settings.MakeTransparent
     End Sub
 

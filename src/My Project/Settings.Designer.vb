@@ -42,13 +42,33 @@ Namespace My
             End Set
         End Property
 
-        <Global.System.Configuration.UserScopedSettingAttribute(), Global.System.Configuration.DefaultSettingValueAttribute("45, 45, 48")>
-        Public Property EmptyColor() As Global.System.Drawing.Color
+        <Global.System.Configuration.UserScopedSettingAttribute(), Global.System.Configuration.DefaultSettingValueAttribute("45")>
+        Public Property EmptyColorR() As Integer
             Get
-                Return CType(Me("EmptyColor"), Global.System.Drawing.Color)
+                Return CType(Me("EmptyColorR"), Integer)
             End Get
-            Set(ByVal value As Global.System.Drawing.Color)
-                Me("EmptyColor") = value
+            Set(ByVal value As Integer)
+                Me("EmptyColorR") = value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(), Global.System.Configuration.DefaultSettingValueAttribute("45")>
+        Public Property EmptyColorG() As Integer
+            Get
+                Return CType(Me("EmptyColorG"), Integer)
+            End Get
+            Set(ByVal value As Integer)
+                Me("EmptyColorG") = value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(), Global.System.Configuration.DefaultSettingValueAttribute("48")>
+        Public Property EmptyColorB() As Integer
+            Get
+                Return CType(Me("EmptyColorB"), Integer)
+            End Get
+            Set(ByVal value As Integer)
+                Me("EmptyColorB") = value
             End Set
         End Property
 
