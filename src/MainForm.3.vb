@@ -395,7 +395,8 @@ Partial Public NotInheritable Class MainForm
             If waitTimer.ElapsedMilliseconds > 1000 Then Exit While
         End While
 
-        If waitTimer.ElapsedMilliseconds > 1000 Then
+        ' Still set only when the second ran out, not when the settings dialog cleared it.
+        If isSplitterBusy Then
 
             ' The offset is zeroed only while the canvas is expanded, then restored from
             ' SavedOffset.

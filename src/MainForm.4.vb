@@ -261,7 +261,7 @@ SaveExit:
         Select Case AppState.CurrentToolMode
             Case AppState.ToolMode.Ruler : GetRulerPictureBox().Invalidate()
             Case AppState.ToolMode.GridMaster : GetGridPictureBox().Invalidate()
-            Case AppState.ToolMode.Awo : GetMainPictureBox().Invalidate()
+            Case AppState.ToolMode.Awo
             Case AppState.ToolMode.SetHorVertRect
         End Select : AppState.FlushMemory()
     End Sub

@@ -1,5 +1,4 @@
 Imports System.Drawing.Imaging
-Imports System.Runtime.InteropServices
 
 Partial Public NotInheritable Class MainForm
     Inherits Form
@@ -123,15 +122,32 @@ Partial Public NotInheritable Class MainForm
 #Region "Picture work on AppState.CanvasImage"
 
     Private Sub FlipHorizontal()
-        AppState.CanvasImage.RotateFlip(RotateFlipType.RotateNoneFlipX)
+        FlipCanvas(True, False)
     End Sub
 
     Private Sub FlipVertical()
-        AppState.CanvasImage.RotateFlip(RotateFlipType.RotateNoneFlipY)
+        FlipCanvas(False, True)
     End Sub
 
     Private Sub FlipBoth()
-        AppState.CanvasImage.RotateFlip(RotateFlipType.RotateNoneFlipXY)
+        FlipCanvas(True, True)
+    End Sub
+
+    ''' <summary>
+    ''' Mirrors CanvasImage pixel by pixel: under Mono's libgdiplus, RotateFlip's plain flips leave
+    ''' a bitmap that has been drawn on unchanged.
+    ''' </summary>
+    Private Sub FlipCanvas(ByVal flipX As Boolean, ByVal flipY As Boolean)
+        Dim canvas As Bitmap = AppState.CanvasImage
+        Dim w As Integer = canvas.Width, h As Integer = canvas.Height
+        Dim pixels() As Integer = AppState.ReadPixels(canvas)
+        Dim flipped(pixels.Length - 1) As Integer
+        For y As Integer = 0 To h - 1
+            For x As Integer = 0 To w - 1
+                flipped(y * w + x) = pixels(If(flipY, h - 1 - y, y) * w + If(flipX, w - 1 - x, x))
+            Next
+        Next
+        AppState.WritePixels(canvas, flipped)
     End Sub
 
     Private Sub ApplyZoom(ByVal factor As Single, ByVal mode As ZoomMode)
@@ -189,22 +205,19 @@ Partial Public NotInheritable Class MainForm
     ''' through its grey level when toGrey is set.
     ''' </summary>
     Private Sub MapCanvasPixels(ByVal table() As Byte, ByVal toGrey As Boolean)
-        Dim canvas As Bitmap = AppState.CanvasImage
-        Dim data As BitmapData = canvas.LockBits(New Rectangle(0, 0, canvas.Width, canvas.Height), ImageLockMode.ReadWrite, PixelFormat.Format32bppArgb)
-        Dim bytes(data.Stride * data.Height - 1) As Byte
-        Marshal.Copy(data.Scan0, bytes, 0, bytes.Length)
-        Dim empty As Color = AppState.EmptyColor
-        For i As Integer = 0 To bytes.Length - 4 Step 4
-            If bytes(i) = empty.B AndAlso bytes(i + 1) = empty.G AndAlso bytes(i + 2) = empty.R AndAlso bytes(i + 3) = 255 Then Continue For
+        Dim pixels() As Integer = AppState.ReadPixels(AppState.CanvasImage)
+        Dim empty As Integer = AppState.EmptyColor.ToArgb()
+        For i As Integer = 0 To pixels.Length - 1
+            If pixels(i) = empty Then Continue For
+            Dim c As Color = Color.FromArgb(pixels(i))
             If toGrey Then
-                Dim grey As Byte = table(CInt(bytes(i + 2) * 0.299 + bytes(i + 1) * 0.587 + bytes(i) * 0.114))
-                bytes(i) = grey : bytes(i + 1) = grey : bytes(i + 2) = grey
+                Dim grey As Byte = table(CInt(c.R * 0.299 + c.G * 0.587 + c.B * 0.114))
+                pixels(i) = Color.FromArgb(c.A, grey, grey, grey).ToArgb()
             Else
-                bytes(i) = table(bytes(i)) : bytes(i + 1) = table(bytes(i + 1)) : bytes(i + 2) = table(bytes(i + 2))
+                pixels(i) = Color.FromArgb(c.A, table(c.R), table(c.G), table(c.B)).ToArgb()
             End If
         Next
-        Marshal.Copy(bytes, 0, data.Scan0, bytes.Length)
-        canvas.UnlockBits(data)
+        AppState.WritePixels(AppState.CanvasImage, pixels)
     End Sub
 
     Private Sub ApplyRotation(ByVal angle As Single, ByVal mode As ZoomMode)
