@@ -236,6 +236,8 @@ Public Module AppState
         Using dialog As New FolderBrowserDialog
             If dialog.ShowDialog() = DialogResult.OK Then LoadFolderTree(dialog.SelectedPath, tree, True)
         End Using
+        ' The browse node is left unselected, so that the next click on it selects it again.
+        tree.SelectedNode = Nothing
     End Sub
 
     ''' <summary>Each OK of the folder dialog adds one more folder under the browse node; Cancel ends.</summary>
@@ -245,6 +247,7 @@ Public Module AppState
                 AddFolderNode(tree.Nodes(0), dialog.SelectedPath, True)
             Loop
         End Using
+        tree.SelectedNode = Nothing
     End Sub
 
     Public Function GetProfileName(ByVal folder As String) As String
