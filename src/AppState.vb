@@ -37,7 +37,8 @@ Public Module AppState
     Public CurrentFilePath As String = ""
     ''' <summary>Where the picture sits inside its square canvas.</summary>
     Public RotationOffset As Point
-    Public SourceTag As String = ""
+    ''' <summary>Where the picture came from: a file named on the command line.</summary>
+    Public SourceTag As String = "file"
 
     ''' <summary>The bitmap the main view shows.</summary>
     Public ReadOnly Property DisplayBitmap As Bitmap

@@ -713,8 +713,9 @@ Partial Public NotInheritable Class MainForm
                 If AppState.CurrentProfile.UseTransparency Then croppedImage.MakeTransparent(Color.FromArgb(AppState.CurrentProfile.TransparentRed, AppState.CurrentProfile.TransparentGreen, AppState.CurrentProfile.TransparentBlue))
             End If
 
+            ' The bitmap is not disposed: under Mono the clipboard keeps it and reads it only when
+            ' another program asks for it.
             Clipboard.SetImage(croppedImage)
-            croppedImage.Dispose()
         End If
     End Sub
 
