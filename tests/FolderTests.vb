@@ -3,12 +3,15 @@ Imports System.Reflection
 
 Public Class FolderTests
 
-    ''' <summary>Picks the folder in the open folder dialog, as a user's OK would.</summary>
-    Private Shared Sub PickInFolderDialog(ByVal folder As String)
+    ''' <summary>Picks the folder in the open folder dialog, as a user's OK would (Cancel for Nothing); then next.</summary>
+    Private Shared Sub PickInFolderDialog(ByVal folder As String, Optional ByVal [next] As Action = Nothing)
         OnDialog(Sub(dialog)
-                     Dim owner As FolderBrowserDialog = dialog.GetType().GetFields(BindingFlags.NonPublic Or BindingFlags.Instance).Select(Function(f) f.GetValue(dialog)).OfType(Of FolderBrowserDialog).First()
-                     owner.SelectedPath = folder
-                     dialog.DialogResult = DialogResult.OK
+                     If folder IsNot Nothing Then
+                         Dim owner As FolderBrowserDialog = dialog.GetType().GetFields(BindingFlags.NonPublic Or BindingFlags.Instance).Select(Function(f) f.GetValue(dialog)).OfType(Of FolderBrowserDialog).First()
+                         owner.SelectedPath = folder
+                     End If
+                     If [next] IsNot Nothing Then [next]()
+                     dialog.DialogResult = If(folder Is Nothing, DialogResult.Cancel, DialogResult.OK)
                  End Sub)
     End Sub
 
@@ -25,6 +28,20 @@ Public Class FolderTests
             Assert.Equal("inner", folderNode.Nodes(0).Text)
             tree.SelectedNode = folderNode
             Assert.Equal(folders(0), AppState.Folders(1))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub WithMultiSelectEachOkAddsAFolderUntilCancel()
+        Dim folders() As String = MakeFolders("A", "B")
+        Using form As MainForm = StartForm()
+            My.MySettings.Default.AllowMultiSelect = True
+            AppState.ApplySettings()
+            Dim tree As TreeView = Slots(form)(1).TreeView
+            PickInFolderDialog(folders(0), Sub() PickInFolderDialog(folders(1), Sub() PickInFolderDialog(Nothing)))
+            tree.SelectedNode = tree.Nodes(0)
+            Assert.Equal(folders, tree.Nodes(0).Nodes.Cast(Of TreeNode).Select(Function(node) CStr(node.Tag)).ToArray())
+            Assert.Null(tree.SelectedNode)
         End Using
     End Sub
 
