@@ -399,7 +399,7 @@ Partial Public NotInheritable Class MainForm
         If isSplitterBusy Then
 
             ' The offset is zeroed only while the canvas is expanded, then restored from
-            ' SavedOffset.
+            ' RotationOffset.
             imageOffset = New Point(0, 0)
             AppState.DisplayImage = New Bitmap(AppState.SourceBitmap)
 
@@ -510,7 +510,7 @@ Partial Public NotInheritable Class MainForm
                 GetLowerImageBox().Visible = False
                 GetMainPictureBox().Visible = False
                 GetMagnifyPictureBox().Visible = True
-                ' The magnifier gets its own copy, so later changes to WorkingBitmap appear only
+                ' The magnifier gets its own copy, so later changes to DisplayImage appear only
                 ' after the next layout.
                 GetMagnifyPictureBox().Image = New Bitmap(AppState.DisplayImage)
                 GetMagnifyPictureBox().Size = newSize

@@ -27,11 +27,11 @@ Partial Public NotInheritable Class MainForm
     Private Sub OnFormLoad(sender As Object, e As EventArgs) Handles Me.Load
         AppState.ApplySettings()
 
-        ' The picture named at the start is built as a long hold on the settings button builds it.
+        ' The picture named at the start is built as a long hold on the settings button builds it;
+        ' ResetView below puts it at its start offset.
         If AppState.SourceBitmap IsNot Nothing Then
             AppState.DisplayImage = New Bitmap(AppState.SourceBitmap)
             ExpandCanvasForRotation()
-            imageOffset = AppState.RotationOffset
             ApplyEffects(fullRefresh)
             isPaintSuspended = False
         End If
