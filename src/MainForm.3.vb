@@ -258,9 +258,7 @@ Partial Public NotInheritable Class MainForm
     End Sub
 
     Private Sub CaptureCtrlState(ByVal tree As TreeView, ByVal e As TreeViewCancelEventArgs)
-        ' The comparison runs before the mask: CInt(True) is -1, so the result is True exactly
-        ' when GetKeyState returns a positive value.
-        isCtrlDown = ((CInt(NativeMethods.User32.GetKeyState(1) > 0) And &H8000) <> 0)
+        isCtrlDown = ((NativeMethods.User32.GetKeyState(Keys.ControlKey) And &H8000) <> 0)
     End Sub
 
     Private Sub OnAfterSelectNode(ByVal tree As TreeView, ByVal e As TreeViewEventArgs)

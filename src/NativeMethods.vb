@@ -18,17 +18,11 @@ Friend NotInheritable Class NativeMethods
         End Function
 
         ''' <summary>
-        ''' As Windows tells a key's state: the high bit (&amp;H8000) set while it is down. Keys 1, 2
-        ''' and 4 are the left, right and middle mouse buttons.
+        ''' As Windows tells a key's state: the high bit (&amp;H8000) set while it is down. The Ctrl
+        ''' key (Keys.ControlKey) is the one asked for.
         ''' </summary>
         Public Shared Function GetKeyState(ByVal key As Integer) As Short
-            Dim button As MouseButtons = MouseButtons.None
-            Select Case key
-                Case 1 : button = MouseButtons.Left
-                Case 2 : button = MouseButtons.Right
-                Case 4 : button = MouseButtons.Middle
-            End Select
-            If button <> MouseButtons.None AndAlso (Control.MouseButtons And button) = button Then Return Short.MinValue
+            If key = Keys.ControlKey AndAlso (Control.ModifierKeys And Keys.Control) = Keys.Control Then Return Short.MinValue
             Return 0
         End Function
 

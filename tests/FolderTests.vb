@@ -28,7 +28,24 @@ Public Class FolderTests
             Assert.Equal("inner", folderNode.Nodes(0).Text)
             tree.SelectedNode = folderNode
             Assert.Equal(folders(0), AppState.Folders(1))
+
+            ' With Ctrl held, the browse node only closes, and no dialog opens.
+            HoldCtrl(True)
+            Try
+                tree.SelectedNode = tree.Nodes(0)
+            Finally
+                HoldCtrl(False)
+            End Try
+            Assert.False(tree.Nodes(0).IsExpanded)
+            Assert.Null(tree.SelectedNode)
         End Using
+    End Sub
+
+    ''' <summary>Holds Ctrl down or lets it go in Mono's X11 keyboard state, as a key press would.</summary>
+    Private Shared Sub HoldCtrl(ByVal down As Boolean)
+        Dim x11 As Type = GetType(Form).Assembly.GetType("System.Windows.Forms.XplatUIX11")
+        Dim keyboard As Object = x11.GetField("Keyboard", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
+        CType(keyboard.GetType().GetField("key_state_table", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(keyboard), Byte())(Keys.ControlKey) = If(down, CByte(&H80), CByte(0))
     End Sub
 
     <Fact>
