@@ -91,7 +91,7 @@ Partial Public NotInheritable Class MainForm
                         If MessageBox.Show(LConfirmTX, Localizer.GetString(-1204988801), MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation) = Windows.Forms.DialogResult.Yes Then
                             ' Accepting switches the target to the PNG branch's extension, both in
                             ' the path and in the Select below.
-                            LSaveDlgDIS_ = LSaveDlgDIS_.Replace(LSavePathExt, Localizer.GetString(-1204994350))
+                            LSaveDlgDIS_ = LSaveDlgDIS_.Remove(LSaveDlgDIS_.Length - LSavePathExt.Length) & Localizer.GetString(-1204994350)
                             LSavePathExt = Localizer.GetString(-1204994350)
                             ' If the new PNG name already exists and overwrite is declined, the
                             ' jump skips the save and leaves the stored folder unchanged.
@@ -143,8 +143,9 @@ Partial Public NotInheritable Class MainForm
 
                 Cursor = Cursors.Default
             End If
-        Catch
+        Catch ex As Exception
             Cursor = Cursors.Default
+            MessageBox.Show(ex.Message, Localizer.GetString(-1204988801), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
 SaveExit:
         If My.Settings.PinnedToTop Then NativeMethods.SetTopMost(CLng(Me.Handle), True)

@@ -94,6 +94,24 @@ Public Class ToolTests
             Assert.Equal("PNG (*.png)", shownFilter)
             Assert.Equal("BM", Text.Encoding.ASCII.GetString(File.ReadAllBytes(Path.Combine(folder, "out")), 0, 2))
             Assert.Equal(folder, My.MySettings.Default.DefaultSaveDirectory)
+
+            ' An upper-case extension is switched as well, not kept.
+            SaveAs(Path.Combine(folder, "up.PNG"), Sub(warning) ClickButton(warning, "Yes"))
+            Run(form.ToolButtonSlot12, "OnMouseDown", Mouse(MouseButtons.Left))
+            Assert.True(File.Exists(Path.Combine(folder, "up")))
+            Assert.False(File.Exists(Path.Combine(folder, "up.PNG")))
+
+            ' A save that fails says so: the switched name is the folder "inner", not a file.
+            Dim told As Boolean = False
+            SaveAs(Path.Combine(folder, "inner.png"), Sub(warning)
+                                                          OnDialog(Sub(message)
+                                                                       told = True
+                                                                       ClickButton(message, "OK")
+                                                                   End Sub)
+                                                          ClickButton(warning, "Yes")
+                                                      End Sub)
+            Run(form.ToolButtonSlot12, "OnMouseDown", Mouse(MouseButtons.Left))
+            Assert.True(told)
         End Using
     End Sub
 
