@@ -321,9 +321,9 @@ SaveExit:
                 If AppState.CurrentToolMode = AppState.ToolMode.GridMaster OrElse AppState.CurrentToolMode = AppState.ToolMode.SetHorVertRect Then
                     ' The picture boxes grow by the width the panel gave up: with
                     ' expandedPanelWidth 225, that is 200 in grid modes and 100 otherwise.
-                    GetMainPictureBox().Width = GetMainPictureBox().Width + ((expandedPanelWidth) - 25) : GetGridPictureBox().Width = GetMainPictureBox().Width + ((expandedPanelWidth) - 25)
+                    GetMainPictureBox().Width = GetMainPictureBox().Width + ((expandedPanelWidth) - 25) : GetGridPictureBox().Width = GetGridPictureBox().Width + ((expandedPanelWidth) - 25)
                 Else
-                    GetMainPictureBox().Width = CInt(GetMainPictureBox().Width + (((expandedPanelWidth) - 25) / 2)) : GetRulerPictureBox().Width = CInt(GetMainPictureBox().Width + (((expandedPanelWidth) - 25) / 2))
+                    GetMainPictureBox().Width = CInt(GetMainPictureBox().Width + (((expandedPanelWidth) - 25) / 2)) : GetRulerPictureBox().Width = CInt(GetRulerPictureBox().Width + (((expandedPanelWidth) - 25) / 2))
                 End If
 
                 For Each LDropDownButton As ToolStripItem In GetMainToolStrip().Items : LDropDownButton.DisplayStyle = ToolStripItemDisplayStyle.Image : Next

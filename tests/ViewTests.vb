@@ -81,6 +81,18 @@ Public Class ViewTests
             form.MainSplitContainer.SplitterDistance = 60
             Assert.Equal(form.expandedPanelWidth, form.MainSplitContainer.SplitterDistance)
             Assert.Equal({ToolStripItemDisplayStyle.ImageAndText}, styles())
+
+            ' Narrowing the panel widens the grid box in grid mode and the ruler box otherwise,
+            ' each by its share of the width given up.
+            AppState.CurrentToolMode = AppState.ToolMode.GridMaster
+            Dim gridWidth As Integer = form.GridPictureBox.Width
+            form.MainSplitContainer.SplitterDistance = 20
+            Assert.Equal(gridWidth + form.expandedPanelWidth - 25, form.GridPictureBox.Width)
+            form.MainSplitContainer.SplitterDistance = 60
+            AppState.CurrentToolMode = AppState.ToolMode.Ruler
+            Dim rulerWidth As Integer = form.RulerPictureBox.Width
+            form.MainSplitContainer.SplitterDistance = 20
+            Assert.Equal(CInt(rulerWidth + (form.expandedPanelWidth - 25) / 2), form.RulerPictureBox.Width)
         End Using
     End Sub
 
