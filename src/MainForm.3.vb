@@ -510,6 +510,7 @@ Partial Public NotInheritable Class MainForm
                 GetMagnifyPictureBox().Visible = True
                 ' The magnifier gets its own copy, so later changes to DisplayImage appear only
                 ' after the next layout.
+                If GetMagnifyPictureBox().Image IsNot Nothing Then GetMagnifyPictureBox().Image.Dispose()
                 GetMagnifyPictureBox().Image = New Bitmap(AppState.DisplayImage)
                 GetMagnifyPictureBox().Size = newSize
         End Select
@@ -703,7 +704,7 @@ Partial Public NotInheritable Class MainForm
             Clipboard.SetImage(AppState.DisplayBitmap)
         Else
             ' Get the original bitmap
-            Dim croppedImage As New Bitmap(CropToOriginal())
+            Dim croppedImage As Bitmap = CropToOriginal()
 
             ' Any nonzero angle counts as rotated. Only a rotated image gets the profile's
             ' transparent color.

@@ -56,7 +56,7 @@ Partial Public NotInheritable Class MainForm
                 ' DoEvents lets the wait cursor show before the save blocks the UI thread.
                 Cursor = Cursors.WaitCursor : Application.DoEvents()
                 Dim LSaveDlgDIS_ As String = LSaveDlg.FileName : Dim LSavePathExt As String = Path.GetExtension(LSaveDlgDIS_).ToLower
-                Dim LSaveDlgIMG_ As Bitmap = New Bitmap(CropToOriginal())
+                Dim LSaveDlgIMG_ As Bitmap = CropToOriginal()
                 ' Files saved through the PNG and GIF branches skip the warning about applied
                 ' filters being lost.
                 If LSavePathExt <> Localizer.GetString(-1204994350) AndAlso LSavePathExt <> Localizer.GetString(-1204994308) Then
@@ -96,7 +96,7 @@ Partial Public NotInheritable Class MainForm
                             ' If the new PNG name already exists and overwrite is declined, the
                             ' jump skips the save and leaves the stored folder unchanged.
                             If File.Exists(LSaveDlgDIS_) AndAlso MessageBox.Show(Path.GetFileName(LSaveDlgDIS_) & Localizer.GetString(-1204953838), Localizer.GetString(-1204953625), MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation) = Windows.Forms.DialogResult.No Then
-                                Cursor = Cursors.Default
+                                Cursor = Cursors.Default : LSaveDlgIMG_.Dispose()
                                 GoTo SaveExit
                             End If
                         End If
@@ -271,9 +271,12 @@ SaveExit:
         If AppState.ZoomFactor = 1 AndAlso AppState.RotationAngle = 0 Then
             e.Graphics.DrawImage(AppState.DisplayImage, imageOffset) : Exit Sub
         End If
-        Dim mImageSRC_Bitmap As New Bitmap(RotateImage(AppState.DisplayImage, AppState.RotationAngle))
+        Dim mImageSRC_Bitmap As Bitmap = CType(RotateImage(AppState.DisplayImage, AppState.RotationAngle), Bitmap)
         ' Zoom scales the rotated size, rounded: 800x600 at 0.5 becomes 400x300.
-        If AppState.ZoomFactor <> 1 Then mImageSRC_Bitmap = New Bitmap(mImageSRC_Bitmap, Convert.ToInt32(mImageSRC_Bitmap.Width * (AppState.ZoomFactor)), Convert.ToInt32(mImageSRC_Bitmap.Height * (AppState.ZoomFactor)))
+        If AppState.ZoomFactor <> 1 Then
+            Dim rotatedBitmap As Bitmap = mImageSRC_Bitmap
+            mImageSRC_Bitmap = New Bitmap(rotatedBitmap, Convert.ToInt32(rotatedBitmap.Width * (AppState.ZoomFactor)), Convert.ToInt32(rotatedBitmap.Height * (AppState.ZoomFactor))) : rotatedBitmap.Dispose()
+        End If
         e.Graphics.DrawImage(mImageSRC_Bitmap, imageOffset) : mImageSRC_Bitmap.Dispose() : AppState.FlushMemory()
     End Sub
 #End Region
@@ -351,7 +354,7 @@ SaveExit:
         Cursor = Cursors.WaitCursor
         Try
 
-            If panLockCount > 0 OrElse fitLockCount > 0 Then Exit Sub
+            If panLockCount > 0 OrElse fitLockCount > 0 Then Exit Try
 
             ' Every pass starts from a fresh copy, so effects are never stacked on a previous
             ' result.
@@ -461,7 +464,7 @@ SaveExit:
         ' The frame rectangle is cloned from the canvas in DisplayImage's pixel format. The caller
         ' owns the returned bitmap.
         Dim LBMlayerImage_ As New Bitmap(AppState.CanvasImage) : Dim nLBMframeXXXRect_ As Rectangle = AppState.GetFrameRect(LBMlayerImage_) : Dim noLayerClip_ As Bitmap = AppState.CanvasImage.Clone(nLBMframeXXXRect_, LFileExt)
-        Dim e_LFilter As New Bitmap(noLayerClip_) : noLayerClip_.Dispose() : AppState.FlushMemory() : Return e_LFilter
+        Dim e_LFilter As New Bitmap(noLayerClip_) : noLayerClip_.Dispose() : LBMlayerImage_.Dispose() : AppState.FlushMemory() : Return e_LFilter
     End Function
 
 
