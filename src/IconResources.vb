@@ -2,11 +2,11 @@
 ' pin state shows.
 Public NotInheritable Class IconResources
 
-    Public Shared Function bmy() As Image
+    Public Shared Function PrevFrame() As Image
         Return New Bitmap(24, 24)
     End Function
 
-    Public Shared Function bna() As Image
+    Public Shared Function ZoomFit() As Image
         Return New Bitmap(24, 24)
     End Function
 

@@ -16,52 +16,52 @@ Partial NotInheritable Class MainForm
     Me.StatusBar = New System.Windows.Forms.StatusStrip()
     Me.CountCaptionLabel = New System.Windows.Forms.ToolStripStatusLabel()
     Me.CountValueLabel = New System.Windows.Forms.ToolStripStatusLabel()
-    Me.StatusLabelSlot1 = New System.Windows.Forms.ToolStripStatusLabel()
-    Me.StatusLabelSlot6 = New System.Windows.Forms.ToolStripStatusLabel()
-    Me.StatusLabelSlot3 = New System.Windows.Forms.ToolStripStatusLabel()
-    Me.StatusLabelSlot4 = New System.Windows.Forms.ToolStripStatusLabel()
+    Me.RotationStatusLabel = New System.Windows.Forms.ToolStripStatusLabel()
+    Me.FlipStatusLabel = New System.Windows.Forms.ToolStripStatusLabel()
+    Me.ZoomStatusLabel = New System.Windows.Forms.ToolStripStatusLabel()
+    Me.TonalStatusLabel = New System.Windows.Forms.ToolStripStatusLabel()
     Me.MainViewCaptionLabel = New System.Windows.Forms.ToolStripStatusLabel()
-    Me.StatusLabelSlot9 = New System.Windows.Forms.ToolStripStatusLabel()
-    Me.StatusLabelSlot5 = New System.Windows.Forms.ToolStripStatusLabel()
+    Me.MainViewValueLabel = New System.Windows.Forms.ToolStripStatusLabel()
+    Me.ContrastStatusLabel = New System.Windows.Forms.ToolStripStatusLabel()
     Me.MainViewFitRatioValueLabel = New System.Windows.Forms.ToolStripStatusLabel()
-    Me.StatusLabelSlot7 = New System.Windows.Forms.ToolStripStatusLabel()
+    Me.GammaStatusLabel = New System.Windows.Forms.ToolStripStatusLabel()
     Me.ThumbValueLabel = New System.Windows.Forms.ToolStripStatusLabel()
-    Me.StatusLabelSlot8 = New System.Windows.Forms.ToolStripStatusLabel()
+    Me.ContrastThresholdStatusLabel = New System.Windows.Forms.ToolStripStatusLabel()
     Me.ThumbFitRatioValueLabel = New System.Windows.Forms.ToolStripStatusLabel()
-    Me.StatusLabelSlot11 = New System.Windows.Forms.ToolStripStatusLabel()
-    Me.StatusLabelSlot10 = New System.Windows.Forms.ToolStripStatusLabel()
+    Me.ManualThresholdStatusLabel = New System.Windows.Forms.ToolStripStatusLabel()
+    Me.CurveStatusLabel = New System.Windows.Forms.ToolStripStatusLabel()
     Me.BigThumbFitRatioCaptionLabel = New System.Windows.Forms.ToolStripStatusLabel()
-    Me.StatusLabelSlot2 = New System.Windows.Forms.ToolStripStatusLabel()
+    Me.ChannelStatusLabel = New System.Windows.Forms.ToolStripStatusLabel()
     Me.ProgressLabel = New System.Windows.Forms.ToolStripStatusLabel()
     Me.MainSplitContainer = New System.Windows.Forms.SplitContainer()
     Me.MainToolStrip = New System.Windows.Forms.ToolStrip()
     Me.HomeButton = New System.Windows.Forms.ToolStripButton()
-    Me.ToolButtonSlot9 = New System.Windows.Forms.ToolStripButton()
-    Me.ToolButtonSlot6 = New System.Windows.Forms.ToolStripButton()
+    Me.PrevFrameButton = New System.Windows.Forms.ToolStripButton()
+    Me.PlayButton = New System.Windows.Forms.ToolStripButton()
     Me.NextFrameButton = New System.Windows.Forms.ToolStripButton()
-    Me.ToolButtonSlot7 = New System.Windows.Forms.ToolStripButton()
-    Me.ToolButtonSlot8 = New System.Windows.Forms.ToolStripButton()
-    Me.SeparatorSlot1 = New System.Windows.Forms.ToolStripSeparator()
+    Me.CenterButton = New System.Windows.Forms.ToolStripButton()
+    Me.ViewImageButton = New System.Windows.Forms.ToolStripButton()
+    Me.FitSeparator = New System.Windows.Forms.ToolStripSeparator()
     Me.FitButton = New System.Windows.Forms.ToolStripButton()
-    Me.ToolButtonSlot1 = New System.Windows.Forms.ToolStripButton()
-    Me.ToolButtonSlot2 = New System.Windows.Forms.ToolStripButton()
-    Me.ToolButtonSlot3 = New System.Windows.Forms.ToolStripButton()
-    Me.ToolButtonSlot5 = New System.Windows.Forms.ToolStripButton()
+    Me.ZoomInButton = New System.Windows.Forms.ToolStripButton()
+    Me.ZoomOutButton = New System.Windows.Forms.ToolStripButton()
+    Me.RotateLeftButton = New System.Windows.Forms.ToolStripButton()
+    Me.RotateRightButton = New System.Windows.Forms.ToolStripButton()
     Me.RepeatButton = New System.Windows.Forms.ToolStripButton()
-    Me.SeparatorSlot2 = New System.Windows.Forms.ToolStripSeparator()
+    Me.ConfigSeparator = New System.Windows.Forms.ToolStripSeparator()
     Me.ConfigButton = New System.Windows.Forms.ToolStripButton()
-    Me.SeparatorSlot3 = New System.Windows.Forms.ToolStripSeparator()
-    Me.ToolButtonSlot10 = New System.Windows.Forms.ToolStripButton()
-    Me.SeparatorSlot4 = New System.Windows.Forms.ToolStripSeparator()
+    Me.LeftRightSeparator = New System.Windows.Forms.ToolStripSeparator()
+    Me.LeftRightButton = New System.Windows.Forms.ToolStripButton()
+    Me.SlideshowSeparator = New System.Windows.Forms.ToolStripSeparator()
     Me.SlideshowButton = New System.Windows.Forms.ToolStripButton()
-    Me.ToolButtonSlot14 = New System.Windows.Forms.ToolStripButton()
-    Me.SeparatorSlot5 = New System.Windows.Forms.ToolStripSeparator()
-    Me.ToolButtonSlot13 = New System.Windows.Forms.ToolStripButton()
-    Me.ToolButtonSlot4 = New System.Windows.Forms.ToolStripButton()
+    Me.PinButton = New System.Windows.Forms.ToolStripButton()
+    Me.ThumbSeparator = New System.Windows.Forms.ToolStripSeparator()
+    Me.ThumbButton = New System.Windows.Forms.ToolStripButton()
+    Me.MagnifierButton = New System.Windows.Forms.ToolStripButton()
     Me.BigThumbButton = New System.Windows.Forms.ToolStripButton()
-    Me.SeparatorSlot6 = New System.Windows.Forms.ToolStripSeparator()
-    Me.ToolButtonSlot11 = New System.Windows.Forms.ToolStripButton()
-    Me.ToolButtonSlot12 = New System.Windows.Forms.ToolStripButton()
+    Me.CopySeparator = New System.Windows.Forms.ToolStripSeparator()
+    Me.CopyButton = New System.Windows.Forms.ToolStripButton()
+    Me.SaveButton = New System.Windows.Forms.ToolStripButton()
     Me.WidenSeparator = New System.Windows.Forms.ToolStripSeparator()
     Me.WidenPanelButton = New System.Windows.Forms.ToolStripButton()
     Me.MainPanel = New System.Windows.Forms.Panel()
@@ -100,7 +100,7 @@ Partial NotInheritable Class MainForm
     'StatusBar
     '
     Me.StatusBar.ImageScalingSize = New System.Drawing.Size(20, 20)
-    Me.StatusBar.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.CountCaptionLabel, Me.CountValueLabel, Me.StatusLabelSlot1, Me.StatusLabelSlot6, Me.StatusLabelSlot3, Me.StatusLabelSlot4, Me.MainViewCaptionLabel, Me.StatusLabelSlot9, Me.StatusLabelSlot5, Me.MainViewFitRatioValueLabel, Me.StatusLabelSlot7, Me.ThumbValueLabel, Me.StatusLabelSlot8, Me.ThumbFitRatioValueLabel, Me.StatusLabelSlot11, Me.StatusLabelSlot10, Me.BigThumbFitRatioCaptionLabel, Me.StatusLabelSlot2, Me.ProgressLabel})
+    Me.StatusBar.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.CountCaptionLabel, Me.CountValueLabel, Me.RotationStatusLabel, Me.FlipStatusLabel, Me.ZoomStatusLabel, Me.TonalStatusLabel, Me.MainViewCaptionLabel, Me.MainViewValueLabel, Me.ContrastStatusLabel, Me.MainViewFitRatioValueLabel, Me.GammaStatusLabel, Me.ThumbValueLabel, Me.ContrastThresholdStatusLabel, Me.ThumbFitRatioValueLabel, Me.ManualThresholdStatusLabel, Me.CurveStatusLabel, Me.BigThumbFitRatioCaptionLabel, Me.ChannelStatusLabel, Me.ProgressLabel})
     Me.StatusBar.Location = New System.Drawing.Point(0, 548)
     Me.StatusBar.Name = "statusBar"
     Me.StatusBar.Padding = New System.Windows.Forms.Padding(1, 0, 11, 0)
@@ -120,29 +120,29 @@ Partial NotInheritable Class MainForm
     Me.CountValueLabel.Size = New System.Drawing.Size(10, 17)
     Me.CountValueLabel.Text = "0"
     '
-    'StatusLabelSlot1
+    'RotationStatusLabel
     '
-    Me.StatusLabelSlot1.Name = "sszPage"
-    Me.StatusLabelSlot1.Size = New System.Drawing.Size(38, 17)
-    Me.StatusLabelSlot1.Text = "Page = "
+    Me.RotationStatusLabel.Name = "sszPage"
+    Me.RotationStatusLabel.Size = New System.Drawing.Size(38, 17)
+    Me.RotationStatusLabel.Text = "Page = "
     '
-    'StatusLabelSlot6
+    'FlipStatusLabel
     '
-    Me.StatusLabelSlot6.Name = "sszPage2"
-    Me.StatusLabelSlot6.Size = New System.Drawing.Size(10, 17)
-    Me.StatusLabelSlot6.Text = "0"
+    Me.FlipStatusLabel.Name = "sszPage2"
+    Me.FlipStatusLabel.Size = New System.Drawing.Size(10, 17)
+    Me.FlipStatusLabel.Text = "0"
     '
-    'StatusLabelSlot3
+    'ZoomStatusLabel
     '
-    Me.StatusLabelSlot3.Name = "sszCurrentImageNumber"
-    Me.StatusLabelSlot3.Size = New System.Drawing.Size(39, 17)
-    Me.StatusLabelSlot3.Text = "Image = "
+    Me.ZoomStatusLabel.Name = "sszCurrentImageNumber"
+    Me.ZoomStatusLabel.Size = New System.Drawing.Size(39, 17)
+    Me.ZoomStatusLabel.Text = "Image = "
     '
-    'StatusLabelSlot4
+    'TonalStatusLabel
     '
-    Me.StatusLabelSlot4.Name = "sszCurrentImageNumber2"
-    Me.StatusLabelSlot4.Size = New System.Drawing.Size(10, 17)
-    Me.StatusLabelSlot4.Text = "0"
+    Me.TonalStatusLabel.Name = "sszCurrentImageNumber2"
+    Me.TonalStatusLabel.Size = New System.Drawing.Size(10, 17)
+    Me.TonalStatusLabel.Text = "0"
     '
     'MainViewCaptionLabel
     '
@@ -150,17 +150,17 @@ Partial NotInheritable Class MainForm
     Me.MainViewCaptionLabel.Size = New System.Drawing.Size(50, 17)
     Me.MainViewCaptionLabel.Text = "MainView"
     '
-    'StatusLabelSlot9
+    'MainViewValueLabel
     '
-    Me.StatusLabelSlot9.Name = "sszMainView2"
-    Me.StatusLabelSlot9.Size = New System.Drawing.Size(10, 17)
-    Me.StatusLabelSlot9.Text = "0"
+    Me.MainViewValueLabel.Name = "sszMainView2"
+    Me.MainViewValueLabel.Size = New System.Drawing.Size(10, 17)
+    Me.MainViewValueLabel.Text = "0"
     '
-    'StatusLabelSlot5
+    'ContrastStatusLabel
     '
-    Me.StatusLabelSlot5.Name = "sszMainViewFitRatio"
-    Me.StatusLabelSlot5.Size = New System.Drawing.Size(62, 17)
-    Me.StatusLabelSlot5.Text = "Fit Ratio ="
+    Me.ContrastStatusLabel.Name = "sszMainViewFitRatio"
+    Me.ContrastStatusLabel.Size = New System.Drawing.Size(62, 17)
+    Me.ContrastStatusLabel.Text = "Fit Ratio ="
     '
     'MainViewFitRatioValueLabel
     '
@@ -168,11 +168,11 @@ Partial NotInheritable Class MainForm
     Me.MainViewFitRatioValueLabel.Size = New System.Drawing.Size(10, 17)
     Me.MainViewFitRatioValueLabel.Text = "0"
     '
-    'StatusLabelSlot7
+    'GammaStatusLabel
     '
-    Me.StatusLabelSlot7.Name = "sszThumb"
-    Me.StatusLabelSlot7.Size = New System.Drawing.Size(52, 17)
-    Me.StatusLabelSlot7.Text = "Thumb ="
+    Me.GammaStatusLabel.Name = "sszThumb"
+    Me.GammaStatusLabel.Size = New System.Drawing.Size(52, 17)
+    Me.GammaStatusLabel.Text = "Thumb ="
     '
     'ThumbValueLabel
     '
@@ -180,11 +180,11 @@ Partial NotInheritable Class MainForm
     Me.ThumbValueLabel.Size = New System.Drawing.Size(10, 17)
     Me.ThumbValueLabel.Text = "0"
     '
-    'StatusLabelSlot8
+    'ContrastThresholdStatusLabel
     '
-    Me.StatusLabelSlot8.Name = "sszThumbFitRatio"
-    Me.StatusLabelSlot8.Size = New System.Drawing.Size(49, 17)
-    Me.StatusLabelSlot8.Text = "Fit Ratio"
+    Me.ContrastThresholdStatusLabel.Name = "sszThumbFitRatio"
+    Me.ContrastThresholdStatusLabel.Size = New System.Drawing.Size(49, 17)
+    Me.ContrastThresholdStatusLabel.Text = "Fit Ratio"
     '
     'ThumbFitRatioValueLabel
     '
@@ -192,17 +192,17 @@ Partial NotInheritable Class MainForm
     Me.ThumbFitRatioValueLabel.Size = New System.Drawing.Size(10, 17)
     Me.ThumbFitRatioValueLabel.Text = "0"
     '
-    'StatusLabelSlot11
+    'ManualThresholdStatusLabel
     '
-    Me.StatusLabelSlot11.Name = "sszBigThumb"
-    Me.StatusLabelSlot11.Size = New System.Drawing.Size(61, 17)
-    Me.StatusLabelSlot11.Text = "BigThumb ="
+    Me.ManualThresholdStatusLabel.Name = "sszBigThumb"
+    Me.ManualThresholdStatusLabel.Size = New System.Drawing.Size(61, 17)
+    Me.ManualThresholdStatusLabel.Text = "BigThumb ="
     '
-    'StatusLabelSlot10
+    'CurveStatusLabel
     '
-    Me.StatusLabelSlot10.Name = "sszBigThumb2"
-    Me.StatusLabelSlot10.Size = New System.Drawing.Size(10, 17)
-    Me.StatusLabelSlot10.Text = "0"
+    Me.CurveStatusLabel.Name = "sszBigThumb2"
+    Me.CurveStatusLabel.Size = New System.Drawing.Size(10, 17)
+    Me.CurveStatusLabel.Text = "0"
     '
     'BigThumbFitRatioCaptionLabel
     '
@@ -210,12 +210,12 @@ Partial NotInheritable Class MainForm
     Me.BigThumbFitRatioCaptionLabel.Size = New System.Drawing.Size(57, 17)
     Me.BigThumbFitRatioCaptionLabel.Text = "Fit Ratio:"
     '
-    'StatusLabelSlot2
+    'ChannelStatusLabel
     '
-    Me.StatusLabelSlot2.Name = "sszBigThumbFitRatio2"
-    Me.StatusLabelSlot2.Size = New System.Drawing.Size(10, 17)
-    Me.StatusLabelSlot2.Text = "0"
-    Me.StatusLabelSlot2.TextAlign = System.Drawing.ContentAlignment.TopLeft
+    Me.ChannelStatusLabel.Name = "sszBigThumbFitRatio2"
+    Me.ChannelStatusLabel.Size = New System.Drawing.Size(10, 17)
+    Me.ChannelStatusLabel.Text = "0"
+    Me.ChannelStatusLabel.TextAlign = System.Drawing.ContentAlignment.TopLeft
     '
     'ProgressLabel
     '
@@ -250,7 +250,7 @@ Partial NotInheritable Class MainForm
     '
     Me.MainToolStrip.Dock = System.Windows.Forms.DockStyle.Left
     Me.MainToolStrip.ImageScalingSize = New System.Drawing.Size(24, 24)
-    Me.MainToolStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.HomeButton, Me.ToolButtonSlot9, Me.ToolButtonSlot6, Me.NextFrameButton, Me.ToolButtonSlot7, Me.ToolButtonSlot8, Me.SeparatorSlot1, Me.FitButton, Me.ToolButtonSlot1, Me.ToolButtonSlot2, Me.ToolButtonSlot3, Me.ToolButtonSlot5, Me.RepeatButton, Me.SeparatorSlot2, Me.ConfigButton, Me.SeparatorSlot3, Me.ToolButtonSlot10, Me.SeparatorSlot4, Me.SlideshowButton, Me.ToolButtonSlot14, Me.SeparatorSlot5, Me.ToolButtonSlot13, Me.ToolButtonSlot4, Me.BigThumbButton, Me.SeparatorSlot6, Me.ToolButtonSlot11, Me.ToolButtonSlot12, Me.WidenSeparator, Me.WidenPanelButton})
+    Me.MainToolStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.HomeButton, Me.PrevFrameButton, Me.PlayButton, Me.NextFrameButton, Me.CenterButton, Me.ViewImageButton, Me.FitSeparator, Me.FitButton, Me.ZoomInButton, Me.ZoomOutButton, Me.RotateLeftButton, Me.RotateRightButton, Me.RepeatButton, Me.ConfigSeparator, Me.ConfigButton, Me.LeftRightSeparator, Me.LeftRightButton, Me.SlideshowSeparator, Me.SlideshowButton, Me.PinButton, Me.ThumbSeparator, Me.ThumbButton, Me.MagnifierButton, Me.BigThumbButton, Me.CopySeparator, Me.CopyButton, Me.SaveButton, Me.WidenSeparator, Me.WidenPanelButton})
     Me.MainToolStrip.Location = New System.Drawing.Point(0, 0)
     Me.MainToolStrip.Name = "toolStrip1"
     Me.MainToolStrip.Size = New System.Drawing.Size(88, 551)
@@ -259,7 +259,7 @@ Partial NotInheritable Class MainForm
     '
     'HomeButton
     '
-    Me.HomeButton.Image = CType(resources.GetObject("bc.Image"), System.Drawing.Image)
+    Me.HomeButton.Image = CType(resources.GetObject("HomeButton.Image"), System.Drawing.Image)
     Me.HomeButton.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
     Me.HomeButton.ImageTransparentColor = System.Drawing.Color.Magenta
     Me.HomeButton.Name = "Home"
@@ -267,28 +267,28 @@ Partial NotInheritable Class MainForm
     Me.HomeButton.Text = "Home"
     Me.HomeButton.ToolTipText = "Home (Ctrl+R)"
     '
-    'ToolButtonSlot9
+    'PrevFrameButton
     '
-    Me.ToolButtonSlot9.Image = CType(IconResources.bmy(), System.Drawing.Image)
-    Me.ToolButtonSlot9.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
-    Me.ToolButtonSlot9.ImageTransparentColor = System.Drawing.Color.Magenta
-    Me.ToolButtonSlot9.Name = "Prev Frame"
-    Me.ToolButtonSlot9.Size = New System.Drawing.Size(85, 20)
-    Me.ToolButtonSlot9.Text = "Prev Frame"
+    Me.PrevFrameButton.Image = IconResources.PrevFrame()
+    Me.PrevFrameButton.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+    Me.PrevFrameButton.ImageTransparentColor = System.Drawing.Color.Magenta
+    Me.PrevFrameButton.Name = "Prev Frame"
+    Me.PrevFrameButton.Size = New System.Drawing.Size(85, 20)
+    Me.PrevFrameButton.Text = "Prev Frame"
     '
-    'ToolButtonSlot6
+    'PlayButton
     '
-    Me.ToolButtonSlot6.Image = CType(resources.GetObject("bt.Image"), System.Drawing.Image)
-    Me.ToolButtonSlot6.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
-    Me.ToolButtonSlot6.ImageTransparentColor = System.Drawing.Color.Magenta
-    Me.ToolButtonSlot6.Name = "Play(Pause)"
-    Me.ToolButtonSlot6.Size = New System.Drawing.Size(85, 20)
-    Me.ToolButtonSlot6.Text = "Play"
-    Me.ToolButtonSlot6.ToolTipText = "Play (ctrl+Enter)"
+    Me.PlayButton.Image = CType(resources.GetObject("PlayButton.Image"), System.Drawing.Image)
+    Me.PlayButton.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+    Me.PlayButton.ImageTransparentColor = System.Drawing.Color.Magenta
+    Me.PlayButton.Name = "Play(Pause)"
+    Me.PlayButton.Size = New System.Drawing.Size(85, 20)
+    Me.PlayButton.Text = "Play"
+    Me.PlayButton.ToolTipText = "Play (ctrl+Enter)"
     '
     'NextFrameButton
     '
-    Me.NextFrameButton.Image = CType(resources.GetObject("cg.Image"), System.Drawing.Image)
+    Me.NextFrameButton.Image = CType(resources.GetObject("NextFrameButton.Image"), System.Drawing.Image)
     Me.NextFrameButton.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
     Me.NextFrameButton.ImageTransparentColor = System.Drawing.Color.Magenta
     Me.NextFrameButton.Name = "Next Frame"
@@ -296,96 +296,96 @@ Partial NotInheritable Class MainForm
     Me.NextFrameButton.Text = "Next Frame"
     Me.NextFrameButton.ToolTipText = "Next Frame"
     '
-    'ToolButtonSlot7
+    'CenterButton
     '
-    Me.ToolButtonSlot7.Image = CType(resources.GetObject("bv.Image"), System.Drawing.Image)
-    Me.ToolButtonSlot7.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
-    Me.ToolButtonSlot7.ImageTransparentColor = System.Drawing.Color.Magenta
-    Me.ToolButtonSlot7.Name = "ViewImage"
-    Me.ToolButtonSlot7.Size = New System.Drawing.Size(85, 20)
-    Me.ToolButtonSlot7.Text = "Center"
-    Me.ToolButtonSlot7.ToolTipText = "Center (Ctrl+D)"
+    Me.CenterButton.Image = CType(resources.GetObject("CenterButton.Image"), System.Drawing.Image)
+    Me.CenterButton.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+    Me.CenterButton.ImageTransparentColor = System.Drawing.Color.Magenta
+    Me.CenterButton.Name = "ViewImage"
+    Me.CenterButton.Size = New System.Drawing.Size(85, 20)
+    Me.CenterButton.Text = "Center"
+    Me.CenterButton.ToolTipText = "Center (Ctrl+D)"
     '
-    'ToolButtonSlot8
+    'ViewImageButton
     '
-    Me.ToolButtonSlot8.Image = CType(resources.GetObject("bw.Image"), System.Drawing.Image)
-    Me.ToolButtonSlot8.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
-    Me.ToolButtonSlot8.ImageTransparentColor = System.Drawing.Color.Magenta
-    Me.ToolButtonSlot8.Name = "CenterView"
-    Me.ToolButtonSlot8.Size = New System.Drawing.Size(85, 20)
-    Me.ToolButtonSlot8.Text = "ViewImage"
+    Me.ViewImageButton.Image = CType(resources.GetObject("ViewImageButton.Image"), System.Drawing.Image)
+    Me.ViewImageButton.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+    Me.ViewImageButton.ImageTransparentColor = System.Drawing.Color.Magenta
+    Me.ViewImageButton.Name = "CenterView"
+    Me.ViewImageButton.Size = New System.Drawing.Size(85, 20)
+    Me.ViewImageButton.Text = "ViewImage"
     '
-    'SeparatorSlot1
+    'FitSeparator
     '
-    Me.SeparatorSlot1.Name = "toolStripSeparator2"
-    Me.SeparatorSlot1.Size = New System.Drawing.Size(85, 6)
+    Me.FitSeparator.Name = "toolStripSeparator2"
+    Me.FitSeparator.Size = New System.Drawing.Size(85, 6)
     '
     'FitButton
     '
-    Me.FitButton.Image = CType(IconResources.bna(), System.Drawing.Image)
+    Me.FitButton.Image = IconResources.ZoomFit()
     Me.FitButton.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
     Me.FitButton.ImageTransparentColor = System.Drawing.Color.Magenta
     Me.FitButton.Name = "Zoom(Fit)"
     Me.FitButton.Size = New System.Drawing.Size(85, 20)
     Me.FitButton.Text = "Fit"
     '
-    'ToolButtonSlot1
+    'ZoomInButton
     '
-    Me.ToolButtonSlot1.Image = CType(resources.GetObject("be.Image"), System.Drawing.Image)
-    Me.ToolButtonSlot1.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
-    Me.ToolButtonSlot1.ImageTransparentColor = System.Drawing.Color.Magenta
-    Me.ToolButtonSlot1.Name = "ZoomIn"
-    Me.ToolButtonSlot1.Size = New System.Drawing.Size(85, 20)
-    Me.ToolButtonSlot1.Text = "ZoomIn"
-    Me.ToolButtonSlot1.ToolTipText = "ZoomIn (Ctrl+Plus)"
+    Me.ZoomInButton.Image = CType(resources.GetObject("ZoomInButton.Image"), System.Drawing.Image)
+    Me.ZoomInButton.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+    Me.ZoomInButton.ImageTransparentColor = System.Drawing.Color.Magenta
+    Me.ZoomInButton.Name = "ZoomIn"
+    Me.ZoomInButton.Size = New System.Drawing.Size(85, 20)
+    Me.ZoomInButton.Text = "ZoomIn"
+    Me.ZoomInButton.ToolTipText = "ZoomIn (Ctrl+Plus)"
     '
-    'ToolButtonSlot2
+    'ZoomOutButton
     '
-    Me.ToolButtonSlot2.Image = CType(resources.GetObject("bf.Image"), System.Drawing.Image)
-    Me.ToolButtonSlot2.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
-    Me.ToolButtonSlot2.ImageTransparentColor = System.Drawing.Color.Magenta
-    Me.ToolButtonSlot2.Name = "ZoomOut"
-    Me.ToolButtonSlot2.Size = New System.Drawing.Size(85, 20)
-    Me.ToolButtonSlot2.Text = "ZoomOut"
-    Me.ToolButtonSlot2.ToolTipText = "ZoomOut (Ctrl+Minus)"
+    Me.ZoomOutButton.Image = CType(resources.GetObject("ZoomOutButton.Image"), System.Drawing.Image)
+    Me.ZoomOutButton.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+    Me.ZoomOutButton.ImageTransparentColor = System.Drawing.Color.Magenta
+    Me.ZoomOutButton.Name = "ZoomOut"
+    Me.ZoomOutButton.Size = New System.Drawing.Size(85, 20)
+    Me.ZoomOutButton.Text = "ZoomOut"
+    Me.ZoomOutButton.ToolTipText = "ZoomOut (Ctrl+Minus)"
     '
-    'ToolButtonSlot3
+    'RotateLeftButton
     '
-    Me.ToolButtonSlot3.Image = CType(resources.GetObject("bg.Image"), System.Drawing.Image)
-    Me.ToolButtonSlot3.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
-    Me.ToolButtonSlot3.ImageTransparentColor = System.Drawing.Color.Magenta
-    Me.ToolButtonSlot3.Name = "Rotate-"
-    Me.ToolButtonSlot3.Size = New System.Drawing.Size(85, 20)
-    Me.ToolButtonSlot3.Text = "Rotate-"
-    Me.ToolButtonSlot3.ToolTipText = "Rotate Left"
+    Me.RotateLeftButton.Image = CType(resources.GetObject("RotateLeftButton.Image"), System.Drawing.Image)
+    Me.RotateLeftButton.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+    Me.RotateLeftButton.ImageTransparentColor = System.Drawing.Color.Magenta
+    Me.RotateLeftButton.Name = "Rotate-"
+    Me.RotateLeftButton.Size = New System.Drawing.Size(85, 20)
+    Me.RotateLeftButton.Text = "Rotate-"
+    Me.RotateLeftButton.ToolTipText = "Rotate Left"
     '
-    'ToolButtonSlot5
+    'RotateRightButton
     '
-    Me.ToolButtonSlot5.Image = CType(resources.GetObject("ci.Image"), System.Drawing.Image)
-    Me.ToolButtonSlot5.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
-    Me.ToolButtonSlot5.ImageTransparentColor = System.Drawing.Color.Magenta
-    Me.ToolButtonSlot5.Name = "Rotate+"
-    Me.ToolButtonSlot5.Size = New System.Drawing.Size(85, 20)
-    Me.ToolButtonSlot5.Text = "Rotate+"
-    Me.ToolButtonSlot5.ToolTipText = "Rotate-/Rotate+ (Ctrl+Shift+R/T)"
+    Me.RotateRightButton.Image = CType(resources.GetObject("RotateRightButton.Image"), System.Drawing.Image)
+    Me.RotateRightButton.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+    Me.RotateRightButton.ImageTransparentColor = System.Drawing.Color.Magenta
+    Me.RotateRightButton.Name = "Rotate+"
+    Me.RotateRightButton.Size = New System.Drawing.Size(85, 20)
+    Me.RotateRightButton.Text = "Rotate+"
+    Me.RotateRightButton.ToolTipText = "Rotate-/Rotate+ (Ctrl+Shift+R/T)"
     '
     'RepeatButton
     '
-    Me.RepeatButton.Image = CType(resources.GetObject("cj.Image"), System.Drawing.Image)
+    Me.RepeatButton.Image = CType(resources.GetObject("RepeatButton.Image"), System.Drawing.Image)
     Me.RepeatButton.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
     Me.RepeatButton.ImageTransparentColor = System.Drawing.Color.Magenta
     Me.RepeatButton.Name = "Repeat(All)"
     Me.RepeatButton.Size = New System.Drawing.Size(85, 20)
     Me.RepeatButton.Text = "Repeat"
     '
-    'SeparatorSlot2
+    'ConfigSeparator
     '
-    Me.SeparatorSlot2.Name = "toolStripSeparator3"
-    Me.SeparatorSlot2.Size = New System.Drawing.Size(85, 6)
+    Me.ConfigSeparator.Name = "toolStripSeparator3"
+    Me.ConfigSeparator.Size = New System.Drawing.Size(85, 6)
     '
     'ConfigButton
     '
-    Me.ConfigButton.Image = CType(resources.GetObject("ba.Image"), System.Drawing.Image)
+    Me.ConfigButton.Image = CType(resources.GetObject("ConfigButton.Image"), System.Drawing.Image)
     Me.ConfigButton.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
     Me.ConfigButton.ImageTransparentColor = System.Drawing.Color.Magenta
     Me.ConfigButton.Name = "Config"
@@ -393,29 +393,29 @@ Partial NotInheritable Class MainForm
     Me.ConfigButton.Text = "Config"
     Me.ConfigButton.ToolTipText = "Config"
     '
-    'SeparatorSlot3
+    'LeftRightSeparator
     '
-    Me.SeparatorSlot3.Name = "toolsbarseparateexit"
-    Me.SeparatorSlot3.Size = New System.Drawing.Size(85, 6)
+    Me.LeftRightSeparator.Name = "toolsbarseparateexit"
+    Me.LeftRightSeparator.Size = New System.Drawing.Size(85, 6)
     '
-    'ToolButtonSlot10
+    'LeftRightButton
     '
-    Me.ToolButtonSlot10.Image = CType(resources.GetObject("bz1.Image"), System.Drawing.Image)
-    Me.ToolButtonSlot10.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
-    Me.ToolButtonSlot10.ImageTransparentColor = System.Drawing.Color.Magenta
-    Me.ToolButtonSlot10.Name = "LeftRight"
-    Me.ToolButtonSlot10.Size = New System.Drawing.Size(85, 20)
-    Me.ToolButtonSlot10.Text = "LeftRight"
-    Me.ToolButtonSlot10.ToolTipText = "Left/Right"
+    Me.LeftRightButton.Image = CType(resources.GetObject("LeftRightButton.Image"), System.Drawing.Image)
+    Me.LeftRightButton.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+    Me.LeftRightButton.ImageTransparentColor = System.Drawing.Color.Magenta
+    Me.LeftRightButton.Name = "LeftRight"
+    Me.LeftRightButton.Size = New System.Drawing.Size(85, 20)
+    Me.LeftRightButton.Text = "LeftRight"
+    Me.LeftRightButton.ToolTipText = "Left/Right"
     '
-    'SeparatorSlot4
+    'SlideshowSeparator
     '
-    Me.SeparatorSlot4.Name = "toolStripSeparator4"
-    Me.SeparatorSlot4.Size = New System.Drawing.Size(85, 6)
+    Me.SlideshowSeparator.Name = "toolStripSeparator4"
+    Me.SlideshowSeparator.Size = New System.Drawing.Size(85, 6)
     '
     'SlideshowButton
     '
-    Me.SlideshowButton.Image = CType(resources.GetObject("aw.Image"), System.Drawing.Image)
+    Me.SlideshowButton.Image = CType(resources.GetObject("SlideshowButton.Image"), System.Drawing.Image)
     Me.SlideshowButton.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
     Me.SlideshowButton.ImageTransparentColor = System.Drawing.Color.Magenta
     Me.SlideshowButton.Name = "RunSlidewshow"
@@ -423,40 +423,40 @@ Partial NotInheritable Class MainForm
     Me.SlideshowButton.Text = "Slide/Stop"
     Me.SlideshowButton.ToolTipText = "Slideshow Start/Stop"
     '
-    'ToolButtonSlot14
+    'PinButton
     '
-    Me.ToolButtonSlot14.Image = CType(resources.GetObject("ax.Image"), System.Drawing.Image)
-    Me.ToolButtonSlot14.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
-    Me.ToolButtonSlot14.ImageTransparentColor = System.Drawing.Color.Magenta
-    Me.ToolButtonSlot14.Name = "Open"
-    Me.ToolButtonSlot14.Size = New System.Drawing.Size(85, 20)
-    Me.ToolButtonSlot14.Text = "Open"
+    Me.PinButton.Image = CType(resources.GetObject("PinButton.Image"), System.Drawing.Image)
+    Me.PinButton.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+    Me.PinButton.ImageTransparentColor = System.Drawing.Color.Magenta
+    Me.PinButton.Name = "Open"
+    Me.PinButton.Size = New System.Drawing.Size(85, 20)
+    Me.PinButton.Text = "Open"
     '
-    'SeparatorSlot5
+    'ThumbSeparator
     '
-    Me.SeparatorSlot5.Name = "toolsbarseparateThumbNail"
-    Me.SeparatorSlot5.Size = New System.Drawing.Size(85, 6)
+    Me.ThumbSeparator.Name = "toolsbarseparateThumbNail"
+    Me.ThumbSeparator.Size = New System.Drawing.Size(85, 6)
     '
-    'ToolButtonSlot13
+    'ThumbButton
     '
-    Me.ToolButtonSlot13.Image = CType(resources.GetObject("ay.Image"), System.Drawing.Image)
-    Me.ToolButtonSlot13.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
-    Me.ToolButtonSlot13.ImageTransparentColor = System.Drawing.Color.Magenta
-    Me.ToolButtonSlot13.Name = "ThumbNail"
-    Me.ToolButtonSlot13.Size = New System.Drawing.Size(85, 20)
-    Me.ToolButtonSlot13.Text = "Thumb"
-    Me.ToolButtonSlot13.ToolTipText = "Thumb (Ctrl+T)"
+    Me.ThumbButton.Image = CType(resources.GetObject("ThumbButton.Image"), System.Drawing.Image)
+    Me.ThumbButton.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+    Me.ThumbButton.ImageTransparentColor = System.Drawing.Color.Magenta
+    Me.ThumbButton.Name = "ThumbNail"
+    Me.ThumbButton.Size = New System.Drawing.Size(85, 20)
+    Me.ThumbButton.Text = "Thumb"
+    Me.ThumbButton.ToolTipText = "Thumb (Ctrl+T)"
     '
-    'ToolButtonSlot4
+    'MagnifierButton
     '
-    Me.ToolButtonSlot4.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
-    Me.ToolButtonSlot4.Name = "Magnifier"
-    Me.ToolButtonSlot4.Size = New System.Drawing.Size(85, 20)
-    Me.ToolButtonSlot4.Text = "Magnifier"
+    Me.MagnifierButton.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+    Me.MagnifierButton.Name = "Magnifier"
+    Me.MagnifierButton.Size = New System.Drawing.Size(85, 20)
+    Me.MagnifierButton.Text = "Magnifier"
     '
     'BigThumbButton
     '
-    Me.BigThumbButton.Image = CType(resources.GetObject("bj1.Image"), System.Drawing.Image)
+    Me.BigThumbButton.Image = CType(resources.GetObject("BigThumbButton.Image"), System.Drawing.Image)
     Me.BigThumbButton.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
     Me.BigThumbButton.ImageTransparentColor = System.Drawing.Color.Magenta
     Me.BigThumbButton.Name = "ThumbNailBig"
@@ -464,28 +464,28 @@ Partial NotInheritable Class MainForm
     Me.BigThumbButton.Text = "BigThumb"
     Me.BigThumbButton.ToolTipText = "Big Thumb (Ctrl+H)"
     '
-    'SeparatorSlot6
+    'CopySeparator
     '
-    Me.SeparatorSlot6.Name = "toolStripSeparator1"
-    Me.SeparatorSlot6.Size = New System.Drawing.Size(85, 6)
+    Me.CopySeparator.Name = "toolStripSeparator1"
+    Me.CopySeparator.Size = New System.Drawing.Size(85, 6)
     '
-    'ToolButtonSlot11
+    'CopyButton
     '
-    Me.ToolButtonSlot11.Image = CType(resources.GetObject("toolStripButton1.Image"), System.Drawing.Image)
-    Me.ToolButtonSlot11.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
-    Me.ToolButtonSlot11.ImageTransparentColor = System.Drawing.Color.Magenta
-    Me.ToolButtonSlot11.Name = "toolStripButton1"
-    Me.ToolButtonSlot11.Size = New System.Drawing.Size(85, 20)
-    Me.ToolButtonSlot11.Text = "Copy"
+    Me.CopyButton.Image = CType(resources.GetObject("CopyButton.Image"), System.Drawing.Image)
+    Me.CopyButton.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+    Me.CopyButton.ImageTransparentColor = System.Drawing.Color.Magenta
+    Me.CopyButton.Name = "toolStripButton1"
+    Me.CopyButton.Size = New System.Drawing.Size(85, 20)
+    Me.CopyButton.Text = "Copy"
     '
-    'ToolButtonSlot12
+    'SaveButton
     '
-    Me.ToolButtonSlot12.Image = CType(resources.GetObject("toolStripButton2.Image"), System.Drawing.Image)
-    Me.ToolButtonSlot12.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
-    Me.ToolButtonSlot12.ImageTransparentColor = System.Drawing.Color.Magenta
-    Me.ToolButtonSlot12.Name = "toolStripButton2"
-    Me.ToolButtonSlot12.Size = New System.Drawing.Size(85, 20)
-    Me.ToolButtonSlot12.Text = "Save"
+    Me.SaveButton.Image = CType(resources.GetObject("SaveButton.Image"), System.Drawing.Image)
+    Me.SaveButton.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+    Me.SaveButton.ImageTransparentColor = System.Drawing.Color.Magenta
+    Me.SaveButton.Name = "toolStripButton2"
+    Me.SaveButton.Size = New System.Drawing.Size(85, 20)
+    Me.SaveButton.Text = "Save"
     '
     'WidenSeparator
     '
@@ -495,7 +495,7 @@ Partial NotInheritable Class MainForm
     'WidenPanelButton
     '
     Me.WidenPanelButton.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
-    Me.WidenPanelButton.Image = CType(resources.GetObject("bk1.Image"), System.Drawing.Image)
+    Me.WidenPanelButton.Image = CType(resources.GetObject("WidenPanelButton.Image"), System.Drawing.Image)
     Me.WidenPanelButton.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
     Me.WidenPanelButton.ImageTransparentColor = System.Drawing.Color.Magenta
     Me.WidenPanelButton.Name = "WidenPanel"
@@ -600,51 +600,51 @@ End Sub
     Friend WithEvents StatusBar As System.Windows.Forms.StatusStrip
     Friend WithEvents CountCaptionLabel As System.Windows.Forms.ToolStripStatusLabel
     Friend WithEvents CountValueLabel As System.Windows.Forms.ToolStripStatusLabel
-    Friend WithEvents StatusLabelSlot1 As System.Windows.Forms.ToolStripStatusLabel
-    Friend WithEvents StatusLabelSlot6 As System.Windows.Forms.ToolStripStatusLabel
-    Friend WithEvents StatusLabelSlot3 As System.Windows.Forms.ToolStripStatusLabel
-    Friend WithEvents StatusLabelSlot4 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents RotationStatusLabel As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents FlipStatusLabel As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ZoomStatusLabel As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents TonalStatusLabel As System.Windows.Forms.ToolStripStatusLabel
     Friend WithEvents MainViewCaptionLabel As System.Windows.Forms.ToolStripStatusLabel
-    Friend WithEvents StatusLabelSlot9 As System.Windows.Forms.ToolStripStatusLabel
-    Friend WithEvents StatusLabelSlot5 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents MainViewValueLabel As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ContrastStatusLabel As System.Windows.Forms.ToolStripStatusLabel
     Friend WithEvents MainViewFitRatioValueLabel As System.Windows.Forms.ToolStripStatusLabel
-    Friend WithEvents StatusLabelSlot7 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents GammaStatusLabel As System.Windows.Forms.ToolStripStatusLabel
     Friend WithEvents ThumbValueLabel As System.Windows.Forms.ToolStripStatusLabel
-    Friend WithEvents StatusLabelSlot8 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ContrastThresholdStatusLabel As System.Windows.Forms.ToolStripStatusLabel
     Friend WithEvents ThumbFitRatioValueLabel As System.Windows.Forms.ToolStripStatusLabel
-    Friend WithEvents StatusLabelSlot11 As System.Windows.Forms.ToolStripStatusLabel
-    Friend WithEvents StatusLabelSlot10 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ManualThresholdStatusLabel As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents CurveStatusLabel As System.Windows.Forms.ToolStripStatusLabel
     Friend WithEvents BigThumbFitRatioCaptionLabel As System.Windows.Forms.ToolStripStatusLabel
-    Friend WithEvents StatusLabelSlot2 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ChannelStatusLabel As System.Windows.Forms.ToolStripStatusLabel
     Friend WithEvents ProgressLabel As System.Windows.Forms.ToolStripStatusLabel
     Friend WithEvents MainSplitContainer As System.Windows.Forms.SplitContainer
     Friend WithEvents MainToolStrip As System.Windows.Forms.ToolStrip
     Friend WithEvents HomeButton As System.Windows.Forms.ToolStripButton
-    Friend WithEvents ToolButtonSlot9 As System.Windows.Forms.ToolStripButton
-    Friend WithEvents ToolButtonSlot6 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents PrevFrameButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents PlayButton As System.Windows.Forms.ToolStripButton
     Friend WithEvents NextFrameButton As System.Windows.Forms.ToolStripButton
-    Friend WithEvents ToolButtonSlot7 As System.Windows.Forms.ToolStripButton
-    Friend WithEvents ToolButtonSlot8 As System.Windows.Forms.ToolStripButton
-    Friend WithEvents SeparatorSlot1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents CenterButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ViewImageButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents FitSeparator As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents FitButton As System.Windows.Forms.ToolStripButton
-    Friend WithEvents ToolButtonSlot1 As System.Windows.Forms.ToolStripButton
-    Friend WithEvents ToolButtonSlot2 As System.Windows.Forms.ToolStripButton
-    Friend WithEvents ToolButtonSlot3 As System.Windows.Forms.ToolStripButton
-    Friend WithEvents ToolButtonSlot5 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ZoomInButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ZoomOutButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents RotateLeftButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents RotateRightButton As System.Windows.Forms.ToolStripButton
     Friend WithEvents RepeatButton As System.Windows.Forms.ToolStripButton
-    Friend WithEvents SeparatorSlot2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ConfigSeparator As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents ConfigButton As System.Windows.Forms.ToolStripButton
-    Friend WithEvents SeparatorSlot3 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents ToolButtonSlot10 As System.Windows.Forms.ToolStripButton
-    Friend WithEvents SeparatorSlot4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents LeftRightSeparator As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents LeftRightButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents SlideshowSeparator As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents SlideshowButton As System.Windows.Forms.ToolStripButton
-    Friend WithEvents ToolButtonSlot14 As System.Windows.Forms.ToolStripButton
-    Friend WithEvents SeparatorSlot5 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents ToolButtonSlot13 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents PinButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ThumbSeparator As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ThumbButton As System.Windows.Forms.ToolStripButton
     Friend WithEvents BigThumbButton As System.Windows.Forms.ToolStripButton
-    Friend WithEvents SeparatorSlot6 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents ToolButtonSlot11 As System.Windows.Forms.ToolStripButton
-    Friend WithEvents ToolButtonSlot12 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents CopySeparator As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents CopyButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents SaveButton As System.Windows.Forms.ToolStripButton
     Friend WithEvents WidenSeparator As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents WidenPanelButton As System.Windows.Forms.ToolStripButton
     Friend WithEvents MainPanel As System.Windows.Forms.Panel

@@ -518,7 +518,7 @@ Partial Public NotInheritable Class MainForm
         GetMainPictureBox().Invalidate()
     End Sub
 
-    Private Sub OnPinClick(ByVal sender As Object, ByVal e As MouseEventArgs) Handles ToolButtonSlot14.MouseDown
+    Private Sub OnPinClick(ByVal sender As Object, ByVal e As MouseEventArgs) Handles PinButton.MouseDown
 
         ' DoEvents in ApplyPinnedState can deliver another click, and this flag keeps the toggle
         ' from running twice.
@@ -535,11 +535,11 @@ Partial Public NotInheritable Class MainForm
     Private Sub ApplyPinnedState()
 
         If My.Settings.PinnedToTop Then
-            GetToolButtonSlot14().Image = IconResources.PinToTopPressed()
+            GetPinButton().Image = IconResources.PinToTopPressed()
             NativeMethods.SetTopMost(Me.Handle.ToInt64, True)
             BringToFront()
         Else
-            GetToolButtonSlot14().Image = IconResources.PinToTop()
+            GetPinButton().Image = IconResources.PinToTop()
             ' Unpinning first forces the window to the top, then clears topmost, so it stays in
             ' front without being pinned.
             NativeMethods.SetTopMost(Me.Handle.ToInt64, True)
@@ -558,7 +558,7 @@ Partial Public NotInheritable Class MainForm
     Private Sub OpenWithMode(ByVal e As MouseEventArgs, ByVal showMagnifier As Boolean, ByVal scaledImage As Boolean, ByVal centeredOnPoint As Boolean)
 
         Cursor = Cursors.WaitCursor
-        GetToolButtonSlot13().Enabled = False
+        GetThumbButton().Enabled = False
 
         Dim magnifierIsOpen As Boolean = AppState.IsMagnifierOpen()
 
@@ -577,7 +577,7 @@ Partial Public NotInheritable Class MainForm
             LaunchViewer(LaunchMode.ByReference)
         End If
 
-        GetToolButtonSlot13().Enabled = True
+        GetThumbButton().Enabled = True
         Cursor = Cursors.Default
 
     End Sub
@@ -671,7 +671,7 @@ Partial Public NotInheritable Class MainForm
 
     End Sub
 
-    Private Sub OnEditorClick(ByVal sender As Object, ByVal e As MouseEventArgs) Handles ToolButtonSlot4.MouseDown
+    Private Sub OnEditorClick(ByVal sender As Object, ByVal e As MouseEventArgs) Handles MagnifierButton.MouseDown
 
         StartEditor(e, False, False, False)
 
@@ -679,7 +679,7 @@ Partial Public NotInheritable Class MainForm
 
     Private Sub StartEditor(ByVal e As MouseEventArgs, ByVal showMagnifier As Boolean, ByVal scaledImage As Boolean, ByVal centeredOnPoint As Boolean)
 
-        GetEditorButton().Enabled = False
+        GetMagnifierButton().Enabled = False
 
         ' Check if it is already running
         Dim isOpen As Boolean = (Process.GetProcessesByName("magnify")).Length > 0
@@ -693,11 +693,11 @@ Partial Public NotInheritable Class MainForm
             Threading.Thread.Sleep(250)
         End If
 
-        GetEditorButton().Enabled = True
+        GetMagnifierButton().Enabled = True
 
     End Sub
 
-    Private Sub OnCopyClick(ByVal sender As Object, ByVal e As MouseEventArgs) Handles ToolButtonSlot11.MouseDown
+    Private Sub OnCopyClick(ByVal sender As Object, ByVal e As MouseEventArgs) Handles CopyButton.MouseDown
 
         ' With the effect level at 0, the displayed bitmap goes to the clipboard unchanged.
         If AppState.EffectLevel = 0 Then

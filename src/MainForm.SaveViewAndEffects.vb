@@ -9,7 +9,7 @@ Partial Public NotInheritable Class MainForm
 
 #Region "SAVE_EXPORT"
 
-    Private Sub SaveImageClick(sender As Object, e As MouseEventArgs) Handles ToolButtonSlot12.MouseDown
+    Private Sub SaveImageClick(sender As Object, e As MouseEventArgs) Handles SaveButton.MouseDown
         ' Topmost is dropped while the dialogs are open so they are not hidden behind the pinned
         ' window. It is restored at SaveExit on every path.
         If My.Settings.PinnedToTop Then NativeMethods.SetTopMost(CLng(Me.Handle), False)
@@ -189,7 +189,7 @@ SaveExit:
         If ggState_ = True Then
             hasBusyImage = AppState.IsBusyImageVisible()
             If hasBusyImage = True Then AppState.HideBusyImage()
-            GetToolButtonSlot14().Image = IconResources.PinnedIcon
+            GetPinButton().Image = IconResources.PinnedIcon
 
             ' Topmost is set briefly and cleared again to raise the window without leaving it
             ' pinned.
@@ -479,16 +479,16 @@ SaveExit:
             If AppState.IsVFlipped Then GetFlipStatusLabel().Text = Localizer.GetString(-1204953905) Else GetFlipStatusLabel().Text = Localizer.GetString(-1204953931)
         End If
         ''UPDATE_STATUSBAR_MAINFOMR
-        GetStatusLabelSlot1().Text = Localizer.GetString(-1204953958) & ((-1 * CInt(AppState.RotationAngle * 100.0F)) / 100).ToString(Localizer.GetString(-1204990536)) & Chr(186)
-        GetStatusLabelSlot3().Text = Localizer.GetString(-1204953976) & CInt(AppState.ZoomFactor * 100.0F) & Localizer.GetString(-1204953980)
+        GetRotationStatusLabel().Text = Localizer.GetString(-1204953958) & ((-1 * CInt(AppState.RotationAngle * 100.0F)) / 100).ToString(Localizer.GetString(-1204990536)) & Chr(186)
+        GetZoomStatusLabel().Text = Localizer.GetString(-1204953976) & CInt(AppState.ZoomFactor * 100.0F) & Localizer.GetString(-1204953980)
         GetTonalStatusLabel().Text = CStr(IIf(AppState.TonalEnabled, Localizer.GetString(-1204954253), Localizer.GetString(-1204954268)))
         ' Maps contrast -1..1 to 0..100. An amount of 0 shows 50.
-        GetStatusLabelSlot5().Text = Localizer.GetString(-1204954295) & ((AppState.ContrastAmount * 100.0F + 100.0F) / 2.0F).ToString(Localizer.GetString(-1204990536)) & Localizer.GetString(-1204953980)
+        GetContrastStatusLabel().Text = Localizer.GetString(-1204954295) & ((AppState.ContrastAmount * 100.0F + 100.0F) / 2.0F).ToString(Localizer.GetString(-1204990536)) & Localizer.GetString(-1204953980)
         ' Gamma is shown as a share of 3. A gamma of 1 shows about 33.3.
-        GetStatusLabelSlot7().Text = Localizer.GetString(-1204954305) & (AppState.GammaAmount / 3.0F * 100.0F).ToString(Localizer.GetString(-1204990536)) & Localizer.GetString(-1204953980)
+        GetGammaStatusLabel().Text = Localizer.GetString(-1204954305) & (AppState.GammaAmount / 3.0F * 100.0F).ToString(Localizer.GetString(-1204990536)) & Localizer.GetString(-1204953980)
         ' Maps the threshold 0.01..6.99 to 0..100. A threshold of 1 shows about 14.2.
-        GetStatusLabelSlot8().Text = Localizer.GetString(-1204954321) & ((AppState.ContrastThreshold - 0.01) / 6.98 * 100).ToString(Localizer.GetString(-1204990536)) & Localizer.GetString(-1204953980)
-        GetStatusLabelSlot11().Text = Localizer.GetString(-1204954342) & (AppState.ManualThreshold * 100.0F).ToString(Localizer.GetString(-1204990536)) & Localizer.GetString(-1204954360)
+        GetContrastThresholdStatusLabel().Text = Localizer.GetString(-1204954321) & ((AppState.ContrastThreshold - 0.01) / 6.98 * 100).ToString(Localizer.GetString(-1204990536)) & Localizer.GetString(-1204953980)
+        GetManualThresholdStatusLabel().Text = Localizer.GetString(-1204954342) & (AppState.ManualThreshold * 100.0F).ToString(Localizer.GetString(-1204990536)) & Localizer.GetString(-1204954360)
         GetCurveStatusLabel().Text = CStr(IIf(AppState.ContrastCurveEnabled, Localizer.GetString(-1204954368), Localizer.GetString(-1204954124)))
 
         Dim LChannelText As String

@@ -292,56 +292,56 @@ Partial Public NotInheritable Class MainForm
         Return ConfigButton
     End Function
 
-    Private Function GetEditorButton() As ToolStripButton
-        Return ToolButtonSlot4
+    Private Function GetMagnifierButton() As ToolStripButton
+        Return MagnifierButton
     End Function
 
-    Private Function GetToolButtonSlot13() As ToolStripButton
-        Return ToolButtonSlot13
+    Private Function GetThumbButton() As ToolStripButton
+        Return ThumbButton
     End Function
 
-    Private Function GetToolButtonSlot14() As ToolStripButton
-        Return ToolButtonSlot14
+    Private Function GetPinButton() As ToolStripButton
+        Return PinButton
     End Function
 
-    Private Function GetStatusLabelSlot1() As ToolStripStatusLabel
-        Return StatusLabelSlot1
+    Private Function GetRotationStatusLabel() As ToolStripStatusLabel
+        Return RotationStatusLabel
     End Function
 
-    Private Function GetStatusLabelSlot3() As ToolStripStatusLabel
-        Return StatusLabelSlot3
+    Private Function GetZoomStatusLabel() As ToolStripStatusLabel
+        Return ZoomStatusLabel
     End Function
 
-    Private Function GetStatusLabelSlot5() As ToolStripStatusLabel
-        Return StatusLabelSlot5
+    Private Function GetContrastStatusLabel() As ToolStripStatusLabel
+        Return ContrastStatusLabel
     End Function
 
-    Private Function GetStatusLabelSlot7() As ToolStripStatusLabel
-        Return StatusLabelSlot7
+    Private Function GetGammaStatusLabel() As ToolStripStatusLabel
+        Return GammaStatusLabel
     End Function
 
-    Private Function GetStatusLabelSlot8() As ToolStripStatusLabel
-        Return StatusLabelSlot8
+    Private Function GetContrastThresholdStatusLabel() As ToolStripStatusLabel
+        Return ContrastThresholdStatusLabel
     End Function
 
-    Private Function GetStatusLabelSlot11() As ToolStripStatusLabel
-        Return StatusLabelSlot11
+    Private Function GetManualThresholdStatusLabel() As ToolStripStatusLabel
+        Return ManualThresholdStatusLabel
     End Function
 
     Private Function GetFlipStatusLabel() As ToolStripStatusLabel
-        Return StatusLabelSlot6
+        Return FlipStatusLabel
     End Function
 
     Private Function GetTonalStatusLabel() As ToolStripStatusLabel
-        Return StatusLabelSlot4
+        Return TonalStatusLabel
     End Function
 
     Private Function GetCurveStatusLabel() As ToolStripStatusLabel
-        Return StatusLabelSlot10
+        Return CurveStatusLabel
     End Function
 
     Private Function GetChannelStatusLabel() As ToolStripStatusLabel
-        Return StatusLabelSlot2
+        Return ChannelStatusLabel
     End Function
 
 #End Region

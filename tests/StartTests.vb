@@ -8,7 +8,7 @@ Public Class StartTests
             Assert.Equal(Blue.ToArgb(), CanvasAt(30, 10).ToArgb())
             form.MainPictureBox.Refresh()
             Application.DoEvents()
-            Assert.Equal("100", form.StatusLabelSlot3.Text)
+            Assert.Equal("100", form.ZoomStatusLabel.Text)
             Assert.True(Slots(form)(1).Visible)
         End Using
     End Sub

@@ -7,13 +7,13 @@ Public Class ToolTests
     <Fact>
     Public Sub PinFlipsTheSettingTheIconAndTopmost()
         Using form As MainForm = StartForm()
-            Dim plain As Color = CType(form.ToolButtonSlot14.Image, Bitmap).GetPixel(5, 5)
-            Run(form.ToolButtonSlot14, "OnMouseDown", Mouse(MouseButtons.Left))
+            Dim plain As Color = CType(form.PinButton.Image, Bitmap).GetPixel(5, 5)
+            Run(form.PinButton, "OnMouseDown", Mouse(MouseButtons.Left))
             Assert.True(form.TopMost)
-            Assert.NotEqual(plain, CType(form.ToolButtonSlot14.Image, Bitmap).GetPixel(5, 5))
+            Assert.NotEqual(plain, CType(form.PinButton.Image, Bitmap).GetPixel(5, 5))
             My.MySettings.Default.Reload()
             Assert.True(My.MySettings.Default.PinnedToTop)
-            Run(form.ToolButtonSlot14, "OnMouseDown", Mouse(MouseButtons.Left))
+            Run(form.PinButton, "OnMouseDown", Mouse(MouseButtons.Left))
             Assert.False(form.TopMost)
             Assert.False(My.MySettings.Default.PinnedToTop)
         End Using
@@ -27,14 +27,14 @@ Public Class ToolTests
                          offered = True
                          ClickButton(dialog, "No")
                      End Sub)
-            Run(form.ToolButtonSlot13, "OnMouseDown", Mouse(MouseButtons.Left))
+            Run(form.ThumbButton, "OnMouseDown", Mouse(MouseButtons.Left))
             Assert.True(offered)
-            Assert.True(form.ToolButtonSlot13.Enabled)
+            Assert.True(form.ThumbButton.Enabled)
 
             Process.Start(AppState.EditorPath)
             Threading.Thread.Sleep(300)
             Assert.True(AppState.IsMagnifierOpen())
-            Run(form.ToolButtonSlot13, "OnMouseDown", Mouse(MouseButtons.Middle))
+            Run(form.ThumbButton, "OnMouseDown", Mouse(MouseButtons.Middle))
             Assert.False(AppState.IsMagnifierOpen())
         End Using
     End Sub
@@ -42,9 +42,9 @@ Public Class ToolTests
     <Fact>
     Public Sub MagnifierButtonStartsAndClosesTheMagnifier()
         Using form As MainForm = StartForm()
-            Run(form.ToolButtonSlot4, "OnMouseDown", Mouse(MouseButtons.Left))
+            Run(form.MagnifierButton, "OnMouseDown", Mouse(MouseButtons.Left))
             Assert.True(AppState.IsMagnifierOpen())
-            Run(form.ToolButtonSlot4, "OnMouseDown", Mouse(MouseButtons.Left))
+            Run(form.MagnifierButton, "OnMouseDown", Mouse(MouseButtons.Left))
             Assert.False(AppState.IsMagnifierOpen())
         End Using
     End Sub
@@ -59,14 +59,14 @@ Public Class ToolTests
     <Fact>
     Public Sub CopyPutsThePictureCroppedToItsFrameOnTheClipboard()
         Using form As MainForm = StartForm()
-            Run(form.ToolButtonSlot11, "OnMouseDown", Mouse(MouseButtons.Left))
+            Run(form.CopyButton, "OnMouseDown", Mouse(MouseButtons.Left))
             Dim copied As Bitmap = ClipboardImage()
             Assert.Equal(New Size(40, 30), copied.Size)
             Assert.Equal(Red.ToArgb(), copied.GetPixel(2, 10).ToArgb())
 
             AppState.RotationAngle = 45
             Run(form, "ApplyEffects", New RefreshFlags)
-            Run(form.ToolButtonSlot11, "OnMouseDown", Mouse(MouseButtons.Left))
+            Run(form.CopyButton, "OnMouseDown", Mouse(MouseButtons.Left))
             Assert.Equal(0, ClipboardImage().GetPixel(0, 0).A)
         End Using
     End Sub
@@ -90,14 +90,14 @@ Public Class ToolTests
             AppState.TonalEnabled = True
             Run(form, "ApplyEffects", New RefreshFlags)
             SaveAs(Path.Combine(folder, "out"), Sub(warning) ClickButton(warning, "Yes"))
-            Run(form.ToolButtonSlot12, "OnMouseDown", Mouse(MouseButtons.Left))
+            Run(form.SaveButton, "OnMouseDown", Mouse(MouseButtons.Left))
             Assert.Equal("PNG (*.png)", shownFilter)
             Assert.Equal("BM", Text.Encoding.ASCII.GetString(File.ReadAllBytes(Path.Combine(folder, "out")), 0, 2))
             Assert.Equal(folder, My.MySettings.Default.DefaultSaveDirectory)
 
             ' An upper-case extension is switched as well, not kept.
             SaveAs(Path.Combine(folder, "up.PNG"), Sub(warning) ClickButton(warning, "Yes"))
-            Run(form.ToolButtonSlot12, "OnMouseDown", Mouse(MouseButtons.Left))
+            Run(form.SaveButton, "OnMouseDown", Mouse(MouseButtons.Left))
             Assert.True(File.Exists(Path.Combine(folder, "up")))
             Assert.False(File.Exists(Path.Combine(folder, "up.PNG")))
 
@@ -110,7 +110,7 @@ Public Class ToolTests
                                                                    End Sub)
                                                           ClickButton(warning, "Yes")
                                                       End Sub)
-            Run(form.ToolButtonSlot12, "OnMouseDown", Mouse(MouseButtons.Left))
+            Run(form.SaveButton, "OnMouseDown", Mouse(MouseButtons.Left))
             Assert.True(told)
         End Using
     End Sub
@@ -124,7 +124,7 @@ Public Class ToolTests
                                                         warned = True
                                                         ClickButton(warning, "OK")
                                                     End Sub)
-            Run(form.ToolButtonSlot12, "OnMouseDown", Mouse(MouseButtons.Left))
+            Run(form.SaveButton, "OnMouseDown", Mouse(MouseButtons.Left))
             Assert.True(warned)
             Assert.Empty(Directory.GetFiles(folder))
         End Using

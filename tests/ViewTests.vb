@@ -8,10 +8,10 @@ Public Class ViewTests
             AppState.RotationAngle = -12.5! : AppState.ZoomFactor = 0.5! : AppState.GammaAmount = 1.5! : AppState.ManualThreshold = 0.25!
             form.MainPictureBox.Refresh()
             Application.DoEvents()
-            Assert.StartsWith("12.5", form.StatusLabelSlot1.Text)
-            Assert.Equal("50", form.StatusLabelSlot3.Text)
-            Assert.Equal("50", form.StatusLabelSlot7.Text)
-            Assert.Equal("25", form.StatusLabelSlot11.Text)
+            Assert.StartsWith("12.5", form.RotationStatusLabel.Text)
+            Assert.Equal("50", form.ZoomStatusLabel.Text)
+            Assert.Equal("50", form.GammaStatusLabel.Text)
+            Assert.Equal("25", form.ManualThresholdStatusLabel.Text)
         End Using
     End Sub
 
@@ -42,7 +42,7 @@ Public Class ViewTests
     Public Sub CenterButtonLaysOutTheViewModesAndTheComparisonShowsTheUnprocessedPicture()
         Using form As MainForm = StartForm()
             AppState.TonalEnabled = True
-            Run(form.ToolButtonSlot7, "OnMouseDown", Mouse(MouseButtons.Left))
+            Run(form.CenterButton, "OnMouseDown", Mouse(MouseButtons.Left))
             Assert.Equal(AppState.ToolMode.AboveBelow, AppState.CurrentToolMode)
             Assert.True(form.ThumbViewPictureBox.Visible)
             Assert.False(form.BigPictureBox.Visible)
@@ -56,14 +56,14 @@ Public Class ViewTests
             Dim processed As Color = CanvasAt(2, 10)
             Assert.True(processed.R = processed.G AndAlso processed.G = processed.B)
 
-            Run(form.ToolButtonSlot7, "OnMouseDown", Mouse(MouseButtons.Right))
+            Run(form.CenterButton, "OnMouseDown", Mouse(MouseButtons.Right))
             Assert.Equal(AppState.ToolMode.SideBySide, AppState.CurrentToolMode)
             Assert.True(form.BigPictureBox.Visible)
             Assert.False(form.ThumbViewPictureBox.Visible)
             Assert.True(form.BigPictureBox.Left > form.MainPictureBox.Right)
             Assert.Equal(form.MainPictureBox.Size, form.BigPictureBox.Size)
 
-            Run(form.ToolButtonSlot7, "OnMouseDown", Mouse(MouseButtons.Middle))
+            Run(form.CenterButton, "OnMouseDown", Mouse(MouseButtons.Middle))
             Assert.Equal(AppState.ToolMode.SingleView, AppState.CurrentToolMode)
             Assert.False(form.BigPictureBox.Visible Or form.ThumbViewPictureBox.Visible)
         End Using
