@@ -460,7 +460,7 @@ Partial Public NotInheritable Class MainForm
         GetViewPanel().Location = New Point(0, 0)
 
         Dim adjustment As Integer = 0
-        If isPanelCollapsed = False Then
+        If isPanelExpanded = False Then
             adjustment = 38
         End If
 
@@ -620,7 +620,7 @@ Partial Public NotInheritable Class MainForm
                 Dim xOffset As Integer = -105
                 Dim rightWidth As Integer = 8
 
-                If isPanelCollapsed = False Then
+                If isPanelExpanded = False Then
                     xOffset = -50
                     rightWidth = 20
                 End If

@@ -7,36 +7,36 @@ Partial Public NotInheritable Class MainForm
     Inherits Form
 
 
-#Region "SAVE_EXPORT"
+#Region "Save and export"
 
     Private Sub SaveImageClick(sender As Object, e As MouseEventArgs) Handles SaveButton.MouseDown
         ' Topmost is dropped while the dialogs are open so they are not hidden behind the pinned
         ' window. It is restored at SaveExit on every path.
         If My.Settings.PinnedToTop Then NativeMethods.SetTopMost(CLng(Me.Handle), False)
         Try
-            Dim LFnExtS As String = Path.GetExtension(AppState.CurrentFilePath)
-            Dim LFnStr As String : LFnStr = Nothing
+            Dim extension As String = Path.GetExtension(AppState.CurrentFilePath)
+            Dim suggestedPath As String = Nothing
             ' With no extension in the current path, a default extension is used both for the
             ' suggested name and for the filter lookup.
-            If LFnExtS.Length = 0 Then
-                LFnExtS = Localizer.GetString(-1204994331)
-                LFnStr = AppState.CurrentFilePath & Localizer.GetString(-1204953128) & LFnExtS
+            If extension.Length = 0 Then
+                extension = Localizer.GetString(-1204994331)
+                suggestedPath = AppState.CurrentFilePath & Localizer.GetString(-1204953128) & extension
             Else
-                LFnStr = AppState.CurrentFilePath.Remove(AppState.CurrentFilePath.Length - (LFnExtS.Length)) & Localizer.GetString(-1204953128) & LFnExtS
+                suggestedPath = AppState.CurrentFilePath.Remove(AppState.CurrentFilePath.Length - (extension.Length)) & Localizer.GetString(-1204953128) & extension
             End If
 
-            Dim LExtToIndex As Integer : LExtToIndex = 0
+            Dim filterIndex As Integer = 0
             ' The filter alternates description and pattern, so indices 2, 4, 6 and so on are
             ' checked. The running count becomes FilterIndex: a hit at index 4 gives 2. With no
             ' hit it stays 0.
-            Dim LCBSplit As String() = AppState.SaveAsExtensions.Split("|"c)
-            Dim LExtCount As Integer : LExtCount = 0
-            For L As Integer = 2 To LCBSplit.Length - 1 Step 2
-                LExtCount += 1
+            Dim filterParts As String() = AppState.SaveAsExtensions.Split("|"c)
+            Dim filterCount As Integer = 0
+            For partIndex As Integer = 2 To filterParts.Length - 1 Step 2
+                filterCount += 1
                 ' Contains is a substring test, so the first entry holding the extension text
                 ' wins.
-                If LCBSplit(L).Contains(LFnExtS) Then
-                    LExtToIndex = LExtCount
+                If filterParts(partIndex).Contains(extension) Then
+                    filterIndex = filterCount
                     Exit For
                 End If
             Next
@@ -48,98 +48,98 @@ Partial Public NotInheritable Class MainForm
                 My.Settings.Save()
             End If
 
-            Dim LSaveDlg As New SaveFileDialog()
-            LSaveDlg.InitialDirectory = My.Settings.DefaultSaveDirectory
+            Dim saveDialog As New SaveFileDialog()
+            saveDialog.InitialDirectory = My.Settings.DefaultSaveDirectory
             ' RestoreDirectory keeps the dialog from changing the process working directory.
-            LSaveDlg.FileName = Path.GetFileNameWithoutExtension(LFnStr) : LSaveDlg.Filter = AppState.SaveAsFilter : LSaveDlg.FilterIndex = LExtToIndex : LSaveDlg.RestoreDirectory = True
-            If LSaveDlg.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            saveDialog.FileName = Path.GetFileNameWithoutExtension(suggestedPath) : saveDialog.Filter = AppState.SaveAsFilter : saveDialog.FilterIndex = filterIndex : saveDialog.RestoreDirectory = True
+            If saveDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 ' DoEvents lets the wait cursor show before the save blocks the UI thread.
                 Cursor = Cursors.WaitCursor : Application.DoEvents()
-                Dim LSaveDlgDIS_ As String = LSaveDlg.FileName : Dim LSavePathExt As String = Path.GetExtension(LSaveDlgDIS_).ToLower
-                Dim LSaveDlgIMG_ As Bitmap = CropToOriginal()
+                Dim savePath As String = saveDialog.FileName : Dim saveExtension As String = Path.GetExtension(savePath).ToLower
+                Dim croppedImage As Bitmap = CropToOriginal()
                 ' Files saved through the PNG and GIF branches skip the warning about applied
                 ' filters being lost.
-                If LSavePathExt <> Localizer.GetString(-1204994350) AndAlso LSavePathExt <> Localizer.GetString(-1204994308) Then
-                    Dim LFilterBD As Boolean = False : Dim LFilterGS As Boolean = False
+                If saveExtension <> Localizer.GetString(-1204994350) AndAlso saveExtension <> Localizer.GetString(-1204994308) Then
+                    Dim isBlackAndWhite As Boolean = False : Dim isGrey As Boolean = False
                     ' Both flags are set by reference. The confirmation text is assembled
                     ' differently for one flag or both.
-                    AppState.CheckAppliedFilters(LSaveDlgIMG_, LFilterBD, LFilterGS)
-                    If LFilterBD OrElse LFilterGS Then
-                        Dim LConfirmTX As String = Localizer.GetString(-1204953168)
-                        If LFilterBD AndAlso LFilterGS <> False Then
-                            LConfirmTX += Localizer.GetString(-1204953207)
-                        ElseIf LFilterBD Then
-                            LConfirmTX += Localizer.GetString(-1204953519)
+                    AppState.CheckAppliedFilters(croppedImage, isBlackAndWhite, isGrey)
+                    If isBlackAndWhite OrElse isGrey Then
+                        Dim confirmText As String = Localizer.GetString(-1204953168)
+                        If isBlackAndWhite AndAlso isGrey Then
+                            confirmText += Localizer.GetString(-1204953207)
+                        ElseIf isBlackAndWhite Then
+                            confirmText += Localizer.GetString(-1204953519)
                         Else
-                            LConfirmTX += Localizer.GetString(-1204953548)
+                            confirmText += Localizer.GetString(-1204953548)
                         End If
-                        LConfirmTX += Localizer.GetString(-1204953573)
-                        If LFilterBD AndAlso LFilterGS <> False Then
-                            LConfirmTX += Localizer.GetString(-1204953358)
+                        confirmText += Localizer.GetString(-1204953573)
+                        If isBlackAndWhite AndAlso isGrey Then
+                            confirmText += Localizer.GetString(-1204953358)
                         Else
-                            LConfirmTX += Localizer.GetString(-1204953371)
+                            confirmText += Localizer.GetString(-1204953371)
                         End If
-                        LConfirmTX = LConfirmTX & Localizer.GetString(-1204953398) & LSavePathExt.Remove(0, 1) & Localizer.GetString(-1204953441)
-                        If LFilterBD AndAlso LFilterGS <> False Then
-                            LConfirmTX += Localizer.GetString(-1204953788)
+                        confirmText = confirmText & Localizer.GetString(-1204953398) & saveExtension.Remove(0, 1) & Localizer.GetString(-1204953441)
+                        If isBlackAndWhite AndAlso isGrey Then
+                            confirmText += Localizer.GetString(-1204953788)
                         Else
-                            LConfirmTX += Localizer.GetString(-1204953810)
+                            confirmText += Localizer.GetString(-1204953810)
                         End If
                         ' This text replacement is applied only when SourceTag matches the given
                         ' value.
-                        If AppState.SourceTag = Localizer.GetString(-1205008991) Then LConfirmTX = LConfirmTX.Replace(Localizer.GetString(-1204983861), Localizer.GetString(-1204983866))
-                        If MessageBox.Show(LConfirmTX, Localizer.GetString(-1204988801), MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation) = Windows.Forms.DialogResult.Yes Then
+                        If AppState.SourceTag = Localizer.GetString(-1205008991) Then confirmText = confirmText.Replace(Localizer.GetString(-1204983861), Localizer.GetString(-1204983866))
+                        If MessageBox.Show(confirmText, Localizer.GetString(-1204988801), MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation) = Windows.Forms.DialogResult.Yes Then
                             ' Accepting switches the target to the PNG branch's extension, both in
                             ' the path and in the Select below.
-                            LSaveDlgDIS_ = LSaveDlgDIS_.Remove(LSaveDlgDIS_.Length - LSavePathExt.Length) & Localizer.GetString(-1204994350)
-                            LSavePathExt = Localizer.GetString(-1204994350)
+                            savePath = savePath.Remove(savePath.Length - saveExtension.Length) & Localizer.GetString(-1204994350)
+                            saveExtension = Localizer.GetString(-1204994350)
                             ' If the new PNG name already exists and overwrite is declined, the
                             ' jump skips the save and leaves the stored folder unchanged.
-                            If File.Exists(LSaveDlgDIS_) AndAlso MessageBox.Show(Path.GetFileName(LSaveDlgDIS_) & Localizer.GetString(-1204953838), Localizer.GetString(-1204953625), MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation) = Windows.Forms.DialogResult.No Then
-                                Cursor = Cursors.Default : LSaveDlgIMG_.Dispose()
+                            If File.Exists(savePath) AndAlso MessageBox.Show(Path.GetFileName(savePath) & Localizer.GetString(-1204953838), Localizer.GetString(-1204953625), MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation) = Windows.Forms.DialogResult.No Then
+                                Cursor = Cursors.Default : croppedImage.Dispose()
                                 GoTo SaveExit
                             End If
                         End If
                     End If
                 End If
-                Select Case LSavePathExt
-                    Case Localizer.GetString(-1204994530) : LSaveDlgIMG_.Save(LSaveDlgDIS_, ImageFormat.Bmp)
-                    Case Localizer.GetString(-1204994549) : LSaveDlgIMG_.Save(LSaveDlgDIS_, ImageFormat.Emf)
-                    Case Localizer.GetString(-1204994560) : LSaveDlgIMG_.Save(LSaveDlgDIS_, ImageFormat.Exif)
-                    Case Localizer.GetString(-1204994308) : LSaveDlgIMG_.Save(LSaveDlgDIS_, ImageFormat.Gif)
-                    Case Localizer.GetString(-1204994327) : LSaveDlgIMG_.Save(LSaveDlgDIS_, ImageFormat.Icon)
-                    Case Localizer.GetString(-1204994331) : LSaveDlgIMG_.Save(LSaveDlgDIS_, ImageFormat.Jpeg)
+                Select Case saveExtension
+                    Case Localizer.GetString(-1204994530) : croppedImage.Save(savePath, ImageFormat.Bmp)
+                    Case Localizer.GetString(-1204994549) : croppedImage.Save(savePath, ImageFormat.Emf)
+                    Case Localizer.GetString(-1204994560) : croppedImage.Save(savePath, ImageFormat.Exif)
+                    Case Localizer.GetString(-1204994308) : croppedImage.Save(savePath, ImageFormat.Gif)
+                    Case Localizer.GetString(-1204994327) : croppedImage.Save(savePath, ImageFormat.Icon)
+                    Case Localizer.GetString(-1204994331) : croppedImage.Save(savePath, ImageFormat.Jpeg)
                     Case Localizer.GetString(-1204994350)
                         ' An unrotated image is written as is. A rotated one has filled corners,
                         ' which can be keyed out once it is in 32bpp ARGB.
                         If AppState.RotationAngle = 0 Then
-                            LSaveDlgIMG_.Save(LSaveDlgDIS_, ImageFormat.Png)
+                            croppedImage.Save(savePath, ImageFormat.Png)
                         Else
-                            Dim newRect As New Rectangle(0, 0, LSaveDlgIMG_.Width, LSaveDlgIMG_.Height)
-                            Dim e_LFilter As System.Drawing.Bitmap = LSaveDlgIMG_.Clone(newRect, System.Drawing.Imaging.PixelFormat.Format32bppArgb)
+                            Dim newRect As New Rectangle(0, 0, croppedImage.Width, croppedImage.Height)
+                            Dim transparentImage As System.Drawing.Bitmap = croppedImage.Clone(newRect, System.Drawing.Imaging.PixelFormat.Format32bppArgb)
                             ' Every pixel matching the empty colour becomes transparent, including
                             ' any inside the picture itself.
-                            If AppState.BackgroundSettings.MakeTransparent = True Then e_LFilter.MakeTransparent(Color.FromArgb(AppState.BackgroundSettings.EmptyColorR, AppState.BackgroundSettings.EmptyColorG, AppState.BackgroundSettings.EmptyColorB))
-                            e_LFilter.Save(LSaveDlgDIS_, ImageFormat.Png) : e_LFilter.Dispose()
+                            If AppState.BackgroundSettings.MakeTransparent = True Then transparentImage.MakeTransparent(Color.FromArgb(AppState.BackgroundSettings.EmptyColorR, AppState.BackgroundSettings.EmptyColorG, AppState.BackgroundSettings.EmptyColorB))
+                            transparentImage.Save(savePath, ImageFormat.Png) : transparentImage.Dispose()
                         End If
-                    Case Localizer.GetString(-1204994353) : LSaveDlgIMG_.Save(LSaveDlgDIS_, ImageFormat.Tiff)
-                    Case Localizer.GetString(-1204994373) : LSaveDlgIMG_.Save(LSaveDlgDIS_, ImageFormat.Wmf)
+                    Case Localizer.GetString(-1204994353) : croppedImage.Save(savePath, ImageFormat.Tiff)
+                    Case Localizer.GetString(-1204994373) : croppedImage.Save(savePath, ImageFormat.Wmf)
                     ' Any other extension writes nothing. An unsupported one beeps and lists the
                     ' supported extensions.
                     Case Else
-                        If Not AppState.SupportedExtensions.Contains(LSavePathExt) Then
+                        If Not AppState.SupportedExtensions.Contains(saveExtension) Then
                             Beep()
-                            Dim LErr_FileTypeNotSupported As String = Localizer.GetString(-1204953655) & LSavePathExt & Localizer.GetString(-1204953721)
-                            For Each FTSupported As String In AppState.SupportedExtensions
-                                LErr_FileTypeNotSupported = LErr_FileTypeNotSupported & FTSupported & Localizer.GetString(-1204988899)
+                            Dim notSupportedText As String = Localizer.GetString(-1204953655) & saveExtension & Localizer.GetString(-1204953721)
+                            For Each supportedExtension As String In AppState.SupportedExtensions
+                                notSupportedText = notSupportedText & supportedExtension & Localizer.GetString(-1204988899)
                             Next
-                            MessageBox.Show(LErr_FileTypeNotSupported, Localizer.GetString(-1204988801), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                            MessageBox.Show(notSupportedText, Localizer.GetString(-1204988801), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         End If
                 End Select
-                LSaveDlgIMG_.Dispose()
+                croppedImage.Dispose()
                 ' The folder of the final path, after any switch to PNG, becomes the next starting
                 ' folder.
-                My.Settings.DefaultSaveDirectory = Path.GetDirectoryName(LSaveDlgDIS_) : My.Settings.Save() : LSaveDlgIMG_.Dispose()
+                My.Settings.DefaultSaveDirectory = Path.GetDirectoryName(savePath) : My.Settings.Save()
 
                 Cursor = Cursors.Default
             End If
@@ -155,12 +155,12 @@ SaveExit:
         Dim readSettings As New MagickReadSettings()
         ' Camera white balance is used and auto-brightness is off, so the preview keeps the
         ' camera's own exposure.
-        Dim lDNGReadDefines As ImageMagick.Formats.DngReadDefines = New ImageMagick.Formats.DngReadDefines With {
+        Dim dngDefines As New DngReadDefines With {
             .UseCameraWhitebalance = True,
             .UseAutoWhitebalance = True,
             .DisableAutoBrightness = True
         }
-        readSettings.Defines = lDNGReadDefines
+        readSettings.Defines = dngDefines
         Using image As New MagickImage(AppState.CurrentFilePath, readSettings)
             ' Set the image quality value to 100 when writing the thumbnail
             ' and write it without compression
@@ -168,25 +168,23 @@ SaveExit:
             image.Settings.Compression = CompressionMethod.NoCompression
             ' The Thumbnail format writes the embedded preview rather than the developed raw data.
             image.Format = MagickFormat.Thumbnail
-            Using m As New MemoryStream()
-                image.Write(Localizer.GetString(-1204954053))
-            End Using
+            image.Write(Localizer.GetString(-1204954053))
         End Using
     End Sub
 
 #End Region
 
 
-#Region "!!!STARTUP PIN FORM!!!"
+#Region "Busy state"
 
     Private hasBusyImage As Boolean
     ''' <summary>
     ''' Pin Form To Top 
     ''' </summary>
-    Private Sub SetBusyState(ByVal ggState_ As Boolean)
+    Private Sub SetBusyState(ByVal busy As Boolean)
         ' Pinning hides the busy image if it is shown and remembers that. Releasing relaunches the
         ' viewer only in that case.
-        If ggState_ = True Then
+        If busy = True Then
             hasBusyImage = AppState.IsBusyImageVisible()
             If hasBusyImage = True Then AppState.HideBusyImage()
             GetPinButton().Image = IconResources.PinnedIcon
@@ -195,7 +193,7 @@ SaveExit:
             ' pinned.
             NativeMethods.SetTopMost(Me.Handle.ToInt64(), True) : BringToFront() : Application.DoEvents()
             NativeMethods.SetTopMost(Me.Handle.ToInt64(), False)
-        ElseIf ggState_ = False Then
+        ElseIf busy = False Then
             If hasBusyImage = True Then LaunchViewer(LaunchMode.Normal)
             ApplyPinnedState()
         End If
@@ -204,18 +202,18 @@ SaveExit:
 #End Region
 
 
-#Region "SpecialPurposeCall"
+#Region "Panning and painting"
 
     Private Sub PanStart(sender As Object, e As MouseEventArgs) Handles MainPictureBox.MouseDown
         If e.Button = MouseButtons.Middle Then
-            Dim LSet_ToolMode_ As AppState.ToolMode = AppState.CurrentToolMode
+            Dim previousMode As AppState.ToolMode = AppState.CurrentToolMode
             ' A middle click switches to Awo mode until the button is released or the spinner
             ' timer fires. The previous mode is then restored.
             isWaiting = True : AppState.CurrentToolMode = AppState.ToolMode.Awo : LayoutViewPanels()
             ' DoEvents inside the loop lets the mouse-up or timer tick arrive and clear isWaiting.
             ' The 20 ms sleep keeps the loop from spinning the CPU.
             Do While isWaiting = True : System.Threading.Thread.Sleep(20) : Application.DoEvents() : Loop
-            isWaiting = False : AppState.CurrentToolMode = LSet_ToolMode_ : LayoutViewPanels()
+            isWaiting = False : AppState.CurrentToolMode = previousMode : LayoutViewPanels()
         Else
             ' While a pan or fit lock is held, clicks record dragPoints(1) and (2) in image
             ' coordinates instead of panning.
@@ -271,18 +269,18 @@ SaveExit:
         If AppState.ZoomFactor = 1 AndAlso AppState.RotationAngle = 0 Then
             e.Graphics.DrawImage(AppState.DisplayImage, imageOffset) : Exit Sub
         End If
-        Dim mImageSRC_Bitmap As Bitmap = CType(RotateImage(AppState.DisplayImage, AppState.RotationAngle), Bitmap)
+        Dim previewImage As Bitmap = CType(RotateImage(AppState.DisplayImage, AppState.RotationAngle), Bitmap)
         ' Zoom scales the rotated size, rounded: 800x600 at 0.5 becomes 400x300.
         If AppState.ZoomFactor <> 1 Then
-            Dim rotatedBitmap As Bitmap = mImageSRC_Bitmap
-            mImageSRC_Bitmap = New Bitmap(rotatedBitmap, Convert.ToInt32(rotatedBitmap.Width * (AppState.ZoomFactor)), Convert.ToInt32(rotatedBitmap.Height * (AppState.ZoomFactor))) : rotatedBitmap.Dispose()
+            Dim rotatedBitmap As Bitmap = previewImage
+            previewImage = New Bitmap(rotatedBitmap, Convert.ToInt32(rotatedBitmap.Width * (AppState.ZoomFactor)), Convert.ToInt32(rotatedBitmap.Height * (AppState.ZoomFactor))) : rotatedBitmap.Dispose()
         End If
-        e.Graphics.DrawImage(mImageSRC_Bitmap, imageOffset) : mImageSRC_Bitmap.Dispose() : AppState.FlushMemory()
+        e.Graphics.DrawImage(previewImage, imageOffset) : previewImage.Dispose() : AppState.FlushMemory()
     End Sub
 #End Region
 
 
-#Region "SplitContainer1"
+#Region "Splitter"
 
     Private Sub OnSplitterMoved(sender As Object, e As SplitterEventArgs) Handles MainSplitContainer.SplitterMoved
         ' Static keeps the previous state across calls. Both enums use 0 to 2 for Normal,
@@ -297,28 +295,28 @@ SaveExit:
             ' A width of 30 or more snaps to expandedPanelWidth, and 25 or less snaps to 25.
             ' Widths of 26 to 29 are left alone.
             If GetMainSplitContainer().Panel1.Width >= 30 Then
-                GetMainSplitContainer().SplitterDistance = expandedPanelWidth : SetPanelCollapsed(True, False)
+                GetMainSplitContainer().SplitterDistance = expandedPanelWidth : SetPanelExpanded(True, False)
             ElseIf GetMainSplitContainer().Panel1.Width <= 25 Then
-                GetMainSplitContainer().SplitterDistance = 25 : SetPanelCollapsed(False, False)
+                GetMainSplitContainer().SplitterDistance = 25 : SetPanelExpanded(False, False)
             End If
             isLayoutUpdating = False
         End If
     End Sub
-    Private Sub SetPanelCollapsed(ByVal ggState_ As Boolean, ToggleSPCNT01_ByForce_ As Boolean)
+    Private Sub SetPanelExpanded(ByVal expand As Boolean, force As Boolean)
         ' The guard stops SplitterDistance changes made here from re-running the snapping in
         ' OnSplitterMoved.
         isLayoutUpdating = True
 
-        If ggState_ = True Then
-            If ToggleSPCNT01_ByForce_ = True OrElse isPanelCollapsed = False Then
-                isPanelCollapsed = True : GetMainSplitContainer().SplitterDistance = expandedPanelWidth
-                For Each LDropDownButton As ToolStripItem In GetMainToolStrip().Items
-                    LDropDownButton.DisplayStyle = ToolStripItemDisplayStyle.ImageAndText
+        If expand = True Then
+            If force = True OrElse isPanelExpanded = False Then
+                isPanelExpanded = True : GetMainSplitContainer().SplitterDistance = expandedPanelWidth
+                For Each item As ToolStripItem In GetMainToolStrip().Items
+                    item.DisplayStyle = ToolStripItemDisplayStyle.ImageAndText
                 Next
             End If
         Else
-            If ToggleSPCNT01_ByForce_ = True OrElse isPanelCollapsed = True Then
-                isPanelCollapsed = False
+            If force = True OrElse isPanelExpanded = True Then
+                isPanelExpanded = False
                 GetMainSplitContainer().SplitterDistance = 25
 
                 If AppState.CurrentToolMode = AppState.ToolMode.GridMaster OrElse AppState.CurrentToolMode = AppState.ToolMode.SetHorVertRect Then
@@ -329,7 +327,7 @@ SaveExit:
                     GetMainPictureBox().Width = CInt(GetMainPictureBox().Width + (((expandedPanelWidth) - 25) / 2)) : GetRulerPictureBox().Width = CInt(GetRulerPictureBox().Width + (((expandedPanelWidth) - 25) / 2))
                 End If
 
-                For Each LDropDownButton As ToolStripItem In GetMainToolStrip().Items : LDropDownButton.DisplayStyle = ToolStripItemDisplayStyle.Image : Next
+                For Each item As ToolStripItem In GetMainToolStrip().Items : item.DisplayStyle = ToolStripItemDisplayStyle.Image : Next
             End If
         End If
 
@@ -344,13 +342,13 @@ SaveExit:
 #End Region
 
 
-#Region "GO_FIT_ADV_ORI_CANVAS_DISPLAY"
+#Region "Effects"
 
     ''' <summary>
     ''' Rebuilds CanvasImage from DisplayImage and reapplies each kept setting. A setting not kept
     ''' is reset to its neutral value.
     ''' </summary>
-    Private Sub ApplyEffects(ByVal ggGridType_ As RefreshFlags)
+    Private Sub ApplyEffects(ByVal flags As RefreshFlags)
         Cursor = Cursors.WaitCursor
         Try
 
@@ -358,66 +356,66 @@ SaveExit:
 
             ' Every pass starts from a fresh copy, so effects are never stacked on a previous
             ' result.
-            Dim LtmpBM0 As New Bitmap(AppState.DisplayImage) : AppState.CanvasImage = LtmpBM0
+            AppState.CanvasImage = New Bitmap(AppState.DisplayImage)
 
             ' Both flips are done in one call when both are kept and set.
-            If ggGridType_.KeepHFlip AndAlso AppState.IsHFlipped AndAlso ggGridType_.KeepVFlip AndAlso AppState.IsVFlipped Then
+            If flags.KeepHFlip AndAlso AppState.IsHFlipped AndAlso flags.KeepVFlip AndAlso AppState.IsVFlipped Then
                 FlipBoth()
             Else
-                If ggGridType_.KeepHFlip AndAlso AppState.IsHFlipped Then FlipHorizontal()
-                If ggGridType_.KeepVFlip AndAlso AppState.IsVFlipped Then FlipVertical()
+                If flags.KeepHFlip AndAlso AppState.IsHFlipped Then FlipHorizontal()
+                If flags.KeepVFlip AndAlso AppState.IsVFlipped Then FlipVertical()
             End If
 
             ' Enlargement is applied before the filters and rotation. Reduction is applied after
             ' them.
             If AppState.ZoomFactor >= 1 Then
-                If ggGridType_.KeepZoom = True Then
+                If flags.KeepZoom = True Then
                     If AppState.ZoomFactor <> 1 Then ApplyZoom(AppState.ZoomFactor, ZoomMode.Normal)
                 Else
                     AppState.ZoomFactor = 1
                 End If
             End If
 
-            If ggGridType_.KeepContrastAmount OrElse ggGridType_.KeepGammaAmount OrElse ggGridType_.KeepContrastThreshold Then
+            If flags.KeepContrastAmount OrElse flags.KeepGammaAmount OrElse flags.KeepContrastThreshold Then
                 ' Tonal work runs only if a value differs from neutral (0, 1, 1). Values not kept
                 ' are reset before applying.
                 If AppState.ContrastAmount <> 0 OrElse AppState.GammaAmount <> 1 OrElse AppState.ContrastThreshold <> 1 Then
-                    If ggGridType_.KeepContrastAmount = False Then AppState.ContrastAmount = 0
-                    If ggGridType_.KeepGammaAmount = False Then AppState.GammaAmount = 1
-                    If ggGridType_.KeepContrastThreshold = False Then AppState.ContrastThreshold = 1
+                    If flags.KeepContrastAmount = False Then AppState.ContrastAmount = 0
+                    If flags.KeepGammaAmount = False Then AppState.GammaAmount = 1
+                    If flags.KeepContrastThreshold = False Then AppState.ContrastThreshold = 1
                     ApplyTonal(AppState.ContrastAmount, AppState.GammaAmount)
                 End If
             End If
-            If ggGridType_.KeepManualThreshold = True Then
+            If flags.KeepManualThreshold = True Then
                 ' 0.5 is the neutral threshold and is skipped.
                 If AppState.ManualThreshold <> 0.5F Then ApplyManualThreshold(AppState.ManualThreshold, ZoomMode.Normal)
             Else
                 AppState.ManualThreshold = 0.5F
             End If
-            If ggGridType_.KeepTonal AndAlso AppState.TonalEnabled Then
+            If flags.KeepTonal AndAlso AppState.TonalEnabled Then
                 ApplyTonalFilter()
             End If
-            If ggGridType_.KeepContrastCurve AndAlso AppState.ContrastCurveEnabled Then
+            If flags.KeepContrastCurve AndAlso AppState.ContrastCurveEnabled Then
                 ApplyContrastCurve()
             End If
-            If ggGridType_.DoRefreshPreview = True Then
+            If flags.DoRefreshPreview = True Then
                 RefreshPreview()
             End If
-            If ggGridType_.KeepRotation = True Then
+            If flags.KeepRotation = True Then
                 ' A zero angle is skipped.
                 If AppState.RotationAngle <> 0 Then ApplyRotation(AppState.RotationAngle, ZoomMode.Normal)
             Else
                 AppState.RotationAngle = 0
             End If
             If AppState.ZoomFactor < 1 Then
-                If ggGridType_.KeepZoom = True Then
+                If flags.KeepZoom = True Then
                     If AppState.ZoomFactor <> 1 Then ApplyZoom(AppState.ZoomFactor, ZoomMode.Normal)
                 Else
                     AppState.ZoomFactor = 1
                 End If
             End If
             Application.DoEvents()
-            If ggGridType_.InvalidateCanvas = True Then
+            If flags.InvalidateCanvas = True Then
                 GetMainPictureBox().Invalidate()
             End If
             Application.DoEvents() : AppState.FlushMemory()
@@ -429,7 +427,7 @@ SaveExit:
 #End Region
 
 
-#Region "Adjust Offset on Horizontal and Vertical"
+#Region "Canvas for rotation"
 
     Private Sub ExpandCanvasForRotation()
         ' The side is the diagonal plus one, so the image fits at any angle. A 300x400 image gives
@@ -439,15 +437,15 @@ SaveExit:
         ' because CInt(250.5) rounds to 250.
         AppState.RotationOffset = New Point((-1 * ((CInt(squareWidth / 2)) - CInt(AppState.DisplayImage.Width / 2))), (-1 * ((CInt(squareWidth / 2)) - CInt(AppState.DisplayImage.Height / 2))))
         Dim resized As New Bitmap(squareWidth, squareWidth, System.Drawing.Imaging.PixelFormat.Format32bppArgb)
-        Dim SourceRect As New Rectangle(0, 0, AppState.DisplayImage.Width, AppState.DisplayImage.Height)
-        Dim DestionationRect As New Rectangle(CInt(squareWidth / 2) - (CInt(AppState.DisplayImage.Width / 2)), CInt(squareWidth / 2) - (CInt(AppState.DisplayImage.Height / 2)), AppState.DisplayImage.Width, AppState.DisplayImage.Height)
+        Dim sourceRect As New Rectangle(0, 0, AppState.DisplayImage.Width, AppState.DisplayImage.Height)
+        Dim destinationRect As New Rectangle(CInt(squareWidth / 2) - (CInt(AppState.DisplayImage.Width / 2)), CInt(squareWidth / 2) - (CInt(AppState.DisplayImage.Height / 2)), AppState.DisplayImage.Width, AppState.DisplayImage.Height)
 
         AppState.FlushMemory()
 
-        Using newCanvasAfterSquaring As Graphics = Graphics.FromImage(resized)
+        Using canvas As Graphics = Graphics.FromImage(resized)
             ' Areas outside the image take EmptyColor. The PNG save can later key out that colour.
-            newCanvasAfterSquaring.Clear(AppState.EmptyColor)
-            newCanvasAfterSquaring.DrawImage(AppState.DisplayImage, DestionationRect, SourceRect, GraphicsUnit.Pixel)
+            canvas.Clear(AppState.EmptyColor)
+            canvas.DrawImage(AppState.DisplayImage, destinationRect, sourceRect, GraphicsUnit.Pixel)
         End Using
 
         AppState.FlushMemory()
@@ -459,12 +457,12 @@ SaveExit:
 
 
     Private Function CropToOriginal() As Image
-        Dim LFileExt As System.Drawing.Imaging.PixelFormat = AppState.DisplayImage.PixelFormat
+        Dim displayFormat As System.Drawing.Imaging.PixelFormat = AppState.DisplayImage.PixelFormat
 
         ' The frame rectangle is cloned from the canvas in DisplayImage's pixel format. The caller
         ' owns the returned bitmap.
-        Dim LBMlayerImage_ As New Bitmap(AppState.CanvasImage) : Dim nLBMframeXXXRect_ As Rectangle = AppState.GetFrameRect(LBMlayerImage_) : Dim noLayerClip_ As Bitmap = AppState.CanvasImage.Clone(nLBMframeXXXRect_, LFileExt)
-        Dim e_LFilter As New Bitmap(noLayerClip_) : noLayerClip_.Dispose() : LBMlayerImage_.Dispose() : AppState.FlushMemory() : Return e_LFilter
+        Dim canvasCopy As New Bitmap(AppState.CanvasImage) : Dim frameRect As Rectangle = AppState.GetFrameRect(canvasCopy) : Dim clipped As Bitmap = AppState.CanvasImage.Clone(frameRect, displayFormat)
+        Dim cropped As New Bitmap(clipped) : clipped.Dispose() : canvasCopy.Dispose() : AppState.FlushMemory() : Return cropped
     End Function
 
 
@@ -472,13 +470,11 @@ SaveExit:
     Private Sub UpdateStatusLabels()
         ' The whole status update is skipped while SuppressStatusUpdate is set.
         If AppState.SuppressStatusUpdate Then Exit Sub
-        ''TRANSFORM_PROGRESS
         If AppState.IsHFlipped Then
             If AppState.IsVFlipped Then GetFlipStatusLabel().Text = Localizer.GetString(-1204954090) Else GetFlipStatusLabel().Text = Localizer.GetString(-1204953885)
         Else
             If AppState.IsVFlipped Then GetFlipStatusLabel().Text = Localizer.GetString(-1204953905) Else GetFlipStatusLabel().Text = Localizer.GetString(-1204953931)
         End If
-        ''UPDATE_STATUSBAR_MAINFOMR
         GetRotationStatusLabel().Text = Localizer.GetString(-1204953958) & ((-1 * CInt(AppState.RotationAngle * 100.0F)) / 100).ToString(Localizer.GetString(-1204990536)) & Chr(186)
         GetZoomStatusLabel().Text = Localizer.GetString(-1204953976) & CInt(AppState.ZoomFactor * 100.0F) & Localizer.GetString(-1204953980)
         GetTonalStatusLabel().Text = CStr(IIf(AppState.TonalEnabled, Localizer.GetString(-1204954253), Localizer.GetString(-1204954268)))
@@ -491,21 +487,21 @@ SaveExit:
         GetManualThresholdStatusLabel().Text = Localizer.GetString(-1204954342) & (AppState.ManualThreshold * 100.0F).ToString(Localizer.GetString(-1204990536)) & Localizer.GetString(-1204954360)
         GetCurveStatusLabel().Text = CStr(IIf(AppState.ContrastCurveEnabled, Localizer.GetString(-1204954368), Localizer.GetString(-1204954124)))
 
-        Dim LChannelText As String
-        Dim LToolStripMenuItem10_Count_ As Integer : LToolStripMenuItem10_Count_ = 0
+        Dim channelText As String
+        Dim activeChannels As Integer = 0
         ' Channels are indexed from 1 to ChannelCount. The cases below cover counts from 0 to 5.
-        For LToolStripMenuItem10_X_ As Integer = 1 To AppState.ChannelCount
-            If AppState.ChannelOutputs(LToolStripMenuItem10_X_) <> Localizer.GetString(-1204989001) Then LToolStripMenuItem10_Count_ += 1
+        For channel As Integer = 1 To AppState.ChannelCount
+            If AppState.ChannelOutputs(channel) <> Localizer.GetString(-1204989001) Then activeChannels += 1
         Next
-        Select Case LToolStripMenuItem10_Count_
-            Case 0 : LChannelText = Localizer.GetString(-1204954152)
-            Case 1 : LChannelText = Localizer.GetString(-1204954172)
-            Case 2 : LChannelText = Localizer.GetString(-1204954207)
-            Case 3 : LChannelText = Localizer.GetString(-1204954228)
-            Case 4 : LChannelText = Localizer.GetString(-1204954515)
-            Case 5 : LChannelText = Localizer.GetString(-1204954545)
+        Select Case activeChannels
+            Case 0 : channelText = Localizer.GetString(-1204954152)
+            Case 1 : channelText = Localizer.GetString(-1204954172)
+            Case 2 : channelText = Localizer.GetString(-1204954207)
+            Case 3 : channelText = Localizer.GetString(-1204954228)
+            Case 4 : channelText = Localizer.GetString(-1204954515)
+            Case 5 : channelText = Localizer.GetString(-1204954545)
         End Select
-        GetChannelStatusLabel().Text = LChannelText
+        GetChannelStatusLabel().Text = channelText
 
     End Sub
 #End Region

@@ -42,7 +42,7 @@ Partial Public NotInheritable Class MainForm
     Public isWaiting As Boolean = False
     Public isPanDisabled As Boolean = False
     Public expandedPanelWidth As Integer = 86
-    Dim isPanelCollapsed As Boolean = True
+    Dim isPanelExpanded As Boolean = True
     ''' <summary>
     ''' Starts at -1, which matches no array index.
     ''' </summary>
