@@ -8,8 +8,8 @@ Imports System.Runtime.InteropServices
 ''' </summary>
 Public Module AppState
 
-    Public Const chu As Integer = 9
-    Public Const MaxFolders As Integer = chu
+    Public Const SlotCount As Integer = 9
+    Public Const MaxFolders As Integer = SlotCount
     Public Const DefaultGamma As Single = 1
     Public Const DefaultSaturation As Single = 1
 
@@ -40,13 +40,6 @@ Public Module AppState
     ''' <summary>Where the picture came from: a file named on the command line.</summary>
     Public SourceTag As String = "file"
 
-    ''' <summary>The bitmap the main view shows.</summary>
-    Public ReadOnly Property DisplayBitmap As Bitmap
-        Get
-            Return CanvasImage
-        End Get
-    End Property
-
     Public IsHFlipped As Boolean = False
     Public IsVFlipped As Boolean = False
     Public ZoomFactor As Single = 1
@@ -65,7 +58,7 @@ Public Module AppState
     Public SuppressStatusUpdate As Boolean = False
     Public IsRenderDeferred As Boolean = False
 
-    ''' <summary>The fill of the canvas around the picture, and whether a PNG save keys it out.</summary>
+    ''' <summary>The fill of the canvas around the picture, and whether a copy or a PNG save keys it out.</summary>
     Public Class BackgroundOptions
         Public EmptyColorR As Integer
         Public EmptyColorG As Integer
@@ -73,32 +66,7 @@ Public Module AppState
         Public MakeTransparent As Boolean
     End Class
 
-    ''' <summary>What a copy keys out: the fill colour of BackgroundSettings.</summary>
-    Public Class EffectsProfile
-        Public ReadOnly Property UseTransparency As Boolean
-            Get
-                Return BackgroundSettings.MakeTransparent
-            End Get
-        End Property
-        Public ReadOnly Property TransparentRed As Integer
-            Get
-                Return BackgroundSettings.EmptyColorR
-            End Get
-        End Property
-        Public ReadOnly Property TransparentGreen As Integer
-            Get
-                Return BackgroundSettings.EmptyColorG
-            End Get
-        End Property
-        Public ReadOnly Property TransparentBlue As Integer
-            Get
-                Return BackgroundSettings.EmptyColorB
-            End Get
-        End Property
-    End Class
-
     Public BackgroundSettings As New BackgroundOptions
-    Public CurrentProfile As New EffectsProfile
 
     Public ReadOnly Property EmptyColor As Color
         Get
@@ -151,19 +119,19 @@ Public Module AppState
     End Function
 
     ''' <summary>
-    ''' Tells whether the picture was reduced to black and white (bd) and to grey (gs): every pixel
-    ''' not of EmptyColor is black or white, or has equal red, green and blue.
+    ''' Tells whether the picture was reduced to black and white and to grey: every pixel not of
+    ''' EmptyColor is black or white, or has equal red, green and blue.
     ''' </summary>
-    Public Sub CheckAppliedFilters(ByVal bitmap As Bitmap, ByRef bd As Boolean, ByRef gs As Boolean)
+    Public Sub CheckAppliedFilters(ByVal bitmap As Bitmap, ByRef isBlackAndWhite As Boolean, ByRef isGrey As Boolean)
         Dim empty As Integer = EmptyColor.ToArgb()
-        bd = True : gs = True
+        isBlackAndWhite = True : isGrey = True
         For Each pixel As Integer In ReadPixels(bitmap)
             If pixel = empty Then Continue For
             Dim c As Color = Color.FromArgb(pixel)
             If c.R <> c.G OrElse c.G <> c.B Then
-                bd = False : gs = False : Exit For
+                isBlackAndWhite = False : isGrey = False : Exit For
             End If
-            If c.R <> 0 AndAlso c.R <> 255 Then bd = False
+            If c.R <> 0 AndAlso c.R <> 255 Then isBlackAndWhite = False
         Next
     End Sub
 
@@ -177,22 +145,14 @@ Public Module AppState
 #Region "Magnifier"
 
     ''' <summary>The screen magnifier: the program named magnify on the PATH.</summary>
-    Public Const EditorPath As String = "magnify"
+    Public Const MagnifierPath As String = "magnify"
 
     Public Function IsMagnifierOpen() As Boolean
-        Return Process.GetProcessesByName(EditorPath).Length > 0
+        Return Process.GetProcessesByName(MagnifierPath).Length > 0
     End Function
 
     Public Sub CloseMagnifier()
-        MessageService.CloseProgram(EditorPath)
-    End Sub
-
-    Public Function IsBusyImageVisible() As Boolean
-        Return IsMagnifierOpen()
-    End Function
-
-    Public Sub HideBusyImage()
-        CloseMagnifier()
+        MessageService.CloseProgram(MagnifierPath)
     End Sub
 
 #End Region

@@ -22,10 +22,4 @@ Public NotInheritable Class IconResources
         Return pressed
     End Function
 
-    Public Shared ReadOnly Property PinnedIcon As Image
-        Get
-            Return PinToTopPressed()
-        End Get
-    End Property
-
 End Class

@@ -7,7 +7,7 @@ Public Class ItemSlot
     ''' <summary>The folder tree; its Tag is the slot's index.</summary>
     Public ReadOnly TreeView As New TreeView
     ''' <summary>Applies the folders of every slot.</summary>
-    Public ReadOnly CreateFolderButton As New Button
+    Public ReadOnly ApplyButton As New Button
     ''' <summary>Adds a slot after this one; its Tag is the slot's index.</summary>
     Public ReadOnly AddButton As New Button
     ''' <summary>Deletes this slot; its Tag is the slot's index.</summary>
@@ -23,7 +23,7 @@ Public Class ItemSlot
         TreeView.Size = New Size(160, 150)
         AddButton.Tag = index
         DeleteButton.Tag = index
-        Dim buttons() As Button = {CreateFolderButton, AddButton, DeleteButton}
+        Dim buttons() As Button = {ApplyButton, AddButton, DeleteButton}
         Dim texts() As String = {"Apply", "+", "-"}
         For ctr As Integer = 0 To 2
             buttons(ctr).Text = texts(ctr)

@@ -41,7 +41,7 @@ Partial Public NotInheritable Class MainForm
 
             ' Clearing this ends any wait loop in OnHoldCapture, so that wait doesn't count as a
             ' long hold.
-            isSplitterBusy = False
+            isHoldWaiting = False
 
         Catch
         End Try
@@ -111,7 +111,7 @@ Partial Public NotInheritable Class MainForm
         Return level
     End Function
 
-    Private Sub ApplyNewItem(ByVal clickedButton As Button, ByVal e As EventArgs)
+    Private Sub OnApplyButtonClick(ByVal clickedButton As Button, ByVal e As EventArgs)
 
         Dim ctr As Integer
         ' Hide the treeviews only if every folder is specified, otherwise beep and display an error message.
@@ -149,12 +149,12 @@ Partial Public NotInheritable Class MainForm
         AppState.TreesHidden = False
 
         ' The new slot goes right after the slot whose button was clicked.
-        InsertPage(CInt(clickedButton.Tag) + 1)
+        InsertSlot(CInt(clickedButton.Tag) + 1)
         ResetView(Nothing, Nothing)
 
     End Sub
 
-    Private Sub InsertPage(ByVal index As Integer)
+    Private Sub InsertSlot(ByVal index As Integer)
 
         ' Insert a new folder / folder button view into the list
         Dim ctr As Integer
@@ -195,7 +195,7 @@ Partial Public NotInheritable Class MainForm
     Private Sub OnDeleteButtonClick(ByVal obj As Object, ByVal e As EventArgs)
 
         Dim index As Integer = CType(obj.Tag, Integer)
-        RemovePage(index)
+        RemoveSlot(index)
         RefreshAll()
 
         ' Find the next folder button view with no folder specified, and then show it in folder select mode.
@@ -211,7 +211,7 @@ Partial Public NotInheritable Class MainForm
         ResetView(Nothing, Nothing)
     End Sub
 
-    Private Sub RemovePage(ByVal index As Integer)
+    Private Sub RemoveSlot(ByVal index As Integer)
 
         ' Remove a folder / folder button view from the list
         Dim ctr, ctr2, newFolderCtr, newIndex As Integer
@@ -223,17 +223,17 @@ Partial Public NotInheritable Class MainForm
         ' Shuffle all folders backwards to fill the gap left by the deleted one.
         ' Create a temporary array
 
-        Dim tempFilesArray(AppState.MaxFolders) As String
+        Dim tempFolders(AppState.MaxFolders) As String
         newFolderCtr = 0
         For ctr = 1 To AppState.MaxFolders
             If AppState.Folders(ctr) = "" Then Continue For
             newFolderCtr += 1
-            tempFilesArray(newFolderCtr) = AppState.Folders(ctr)
+            tempFolders(newFolderCtr) = AppState.Folders(ctr)
         Next ctr
 
         ' Copy the temporary array back into the folders array
         For ctr2 = 1 To AppState.FolderCount
-            AppState.Folders(ctr2) = tempFilesArray(ctr2)
+            AppState.Folders(ctr2) = tempFolders(ctr2)
         Next ctr2
 
         ' Clear the leftover folders
@@ -345,20 +345,20 @@ Partial Public NotInheritable Class MainForm
             ' Only the last slot's button shows whether all folders are set.
             If clicked Then
                 ' All folders are set.
-                itemSlots(AppState.FolderCount).CreateFolderButton.BackColor = Color.FromArgb(0, 120, 215)
+                itemSlots(AppState.FolderCount).ApplyButton.BackColor = Color.FromArgb(0, 120, 215)
 
                 If AppState.FolderCount = 1 Then
-                    itemSlots(AppState.FolderCount).SlotToolTip.SetToolTip(itemSlots(AppState.FolderCount).CreateFolderButton, "")
+                    itemSlots(AppState.FolderCount).SlotToolTip.SetToolTip(itemSlots(AppState.FolderCount).ApplyButton, "")
                 Else
-                    itemSlots(AppState.FolderCount).SlotToolTip.SetToolTip(itemSlots(AppState.FolderCount).CreateFolderButton, "")
+                    itemSlots(AppState.FolderCount).SlotToolTip.SetToolTip(itemSlots(AppState.FolderCount).ApplyButton, "")
                 End If
             Else
                 ' At least one folder has not been set.
-                itemSlots(AppState.FolderCount).CreateFolderButton.BackColor = Color.LightSteelBlue
+                itemSlots(AppState.FolderCount).ApplyButton.BackColor = Color.LightSteelBlue
                 If AppState.FolderCount = 1 Then
-                    itemSlots(AppState.FolderCount).SlotToolTip.SetToolTip(itemSlots(AppState.FolderCount).CreateFolderButton, "")
+                    itemSlots(AppState.FolderCount).SlotToolTip.SetToolTip(itemSlots(AppState.FolderCount).ApplyButton, "")
                 Else
-                    itemSlots(AppState.FolderCount).SlotToolTip.SetToolTip(itemSlots(AppState.FolderCount).CreateFolderButton, "")
+                    itemSlots(AppState.FolderCount).SlotToolTip.SetToolTip(itemSlots(AppState.FolderCount).ApplyButton, "")
                 End If
             End If
         End If
@@ -366,7 +366,7 @@ Partial Public NotInheritable Class MainForm
 
     Private Sub RefreshPreview()
 
-        AppState.RenderImage(AppState.DisplayBitmap, "")
+        AppState.RenderImage(AppState.CanvasImage, "")
         ' While rendering is deferred, the picture box isn't invalidated.
         If AppState.IsRenderDeferred Then
             Exit Sub
@@ -382,11 +382,11 @@ Partial Public NotInheritable Class MainForm
         waitTimer.Reset()
         waitTimer.Start()
 
-        isSplitterBusy = True
+        isHoldWaiting = True
 
-        ' The wait ends early when isSplitterBusy is cleared during DoEvents, for example by
+        ' The wait ends early when isHoldWaiting is cleared during DoEvents, for example by
         ' RunSettingsDialog. Only a hold longer than one second resets the image.
-        While isSplitterBusy
+        While isHoldWaiting
             ' Wait for up to 1 second
             Application.DoEvents()
             Threading.Thread.Sleep(10)
@@ -394,7 +394,7 @@ Partial Public NotInheritable Class MainForm
         End While
 
         ' Still set only when the second ran out, not when the settings dialog cleared it.
-        If isSplitterBusy Then
+        If isHoldWaiting Then
 
             ' The offset is zeroed only while the canvas is expanded, then restored from
             ' RotationOffset.
@@ -434,16 +434,16 @@ Partial Public NotInheritable Class MainForm
         SetViewMode(e, False, False, False)
     End Sub
 
-    Private Sub SetViewMode(ByVal e As MouseEventArgs, ByVal showFullSize As Boolean, ByVal middleMode As Boolean, ByVal rightMode As Boolean)
+    Private Sub SetViewMode(ByVal e As MouseEventArgs, ByVal asLeftClick As Boolean, ByVal asMiddleClick As Boolean, ByVal asRightClick As Boolean)
 
         ' Set the view mode and lay out the panels
-        If showFullSize OrElse e IsNot Nothing AndAlso e.Button = MouseButtons.Left Then
+        If asLeftClick OrElse e IsNot Nothing AndAlso e.Button = MouseButtons.Left Then
             AppState.CurrentToolMode = AppState.ToolMode.AboveBelow
             LayoutViewPanels()
-        ElseIf middleMode OrElse _
+        ElseIf asMiddleClick OrElse _
         e IsNot Nothing AndAlso e.Button = MouseButtons.Middle Then
             AppState.CurrentToolMode = AppState.ToolMode.SingleView
-        ElseIf rightMode OrElse _
+        ElseIf asRightClick OrElse _
         e IsNot Nothing AndAlso e.Button = MouseButtons.Right Then
             AppState.CurrentToolMode = AppState.ToolMode.SideBySide
             LayoutViewPanels()
@@ -555,23 +555,23 @@ Partial Public NotInheritable Class MainForm
         OpenWithMode(e, False, False, False)
     End Sub
 
-    Private Sub OpenWithMode(ByVal e As MouseEventArgs, ByVal showMagnifier As Boolean, ByVal scaledImage As Boolean, ByVal centeredOnPoint As Boolean)
+    Private Sub OpenWithMode(ByVal e As MouseEventArgs, ByVal asLeftClick As Boolean, ByVal asMiddleClick As Boolean, ByVal asRightClick As Boolean)
 
         Cursor = Cursors.WaitCursor
         GetThumbButton().Enabled = False
 
         Dim magnifierIsOpen As Boolean = AppState.IsMagnifierOpen()
 
-        ' e is read whenever scaledImage is False, so it may be Nothing only when scaledImage is
+        ' e is read whenever asMiddleClick is False, so it may be Nothing only when asMiddleClick is
         ' True.
-        If scaledImage OrElse e.Button = MouseButtons.Middle Then
+        If asMiddleClick OrElse e.Button = MouseButtons.Middle Then
             ' Close the magnifier
             AppState.CloseMagnifier()
-        ElseIf showMagnifier OrElse e.Button = MouseButtons.Left Then
+        ElseIf asLeftClick OrElse e.Button = MouseButtons.Left Then
             If magnifierIsOpen Then AppState.CloseMagnifier()
             Application.DoEvents()
             LaunchViewer(LaunchMode.ByName)
-        ElseIf centeredOnPoint OrElse e.Button = MouseButtons.Right Then
+        ElseIf asRightClick OrElse e.Button = MouseButtons.Right Then
             If magnifierIsOpen Then AppState.CloseMagnifier()
             Application.DoEvents()
             LaunchViewer(LaunchMode.ByReference)
@@ -613,10 +613,6 @@ Partial Public NotInheritable Class MainForm
                 Dim command As String
 
                 Dim viewerOffset As Single = 1
-                Dim currentScreen As System.Drawing.Point = New Point(CInt(Me.Location.X * viewerOffset), CInt(Me.Location.X * viewerOffset))
-
-                Dim viewerScreen As Screen = Screen.FromControl(Me)
-
                 Dim xOffset As Integer = -105
                 Dim rightWidth As Integer = 8
 
@@ -671,25 +667,25 @@ Partial Public NotInheritable Class MainForm
 
     End Sub
 
-    Private Sub OnEditorClick(ByVal sender As Object, ByVal e As MouseEventArgs) Handles MagnifierButton.MouseDown
+    Private Sub OnMagnifierClick(ByVal sender As Object, ByVal e As MouseEventArgs) Handles MagnifierButton.MouseDown
 
-        StartEditor(e, False, False, False)
+        ToggleMagnifier(e, False, False, False)
 
     End Sub
 
-    Private Sub StartEditor(ByVal e As MouseEventArgs, ByVal showMagnifier As Boolean, ByVal scaledImage As Boolean, ByVal centeredOnPoint As Boolean)
+    Private Sub ToggleMagnifier(ByVal e As MouseEventArgs, ByVal asLeftClick As Boolean, ByVal asMiddleClick As Boolean, ByVal asRightClick As Boolean)
 
         GetMagnifierButton().Enabled = False
 
         ' Check if it is already running
-        Dim isOpen As Boolean = (Process.GetProcessesByName("magnify")).Length > 0
+        Dim isOpen As Boolean = AppState.IsMagnifierOpen()
 
         ' Any running process with this name turns the click into a close, so the button toggles
         ' the tool.
-        If scaledImage OrElse e.Button = MouseButtons.Middle OrElse isOpen Then
-            MessageService.CloseProgram("magnify")
+        If asMiddleClick OrElse e.Button = MouseButtons.Middle OrElse isOpen Then
+            AppState.CloseMagnifier()
         Else
-            Process.Start(AppState.EditorPath)
+            Process.Start(AppState.MagnifierPath)
             Threading.Thread.Sleep(250)
         End If
 
@@ -701,15 +697,15 @@ Partial Public NotInheritable Class MainForm
 
         ' With the effect level at 0, the displayed bitmap goes to the clipboard unchanged.
         If AppState.EffectLevel = 0 Then
-            Clipboard.SetImage(AppState.DisplayBitmap)
+            Clipboard.SetImage(AppState.CanvasImage)
         Else
             ' Get the original bitmap
             Dim croppedImage As Bitmap = CropToOriginal()
 
-            ' Any nonzero angle counts as rotated. Only a rotated image gets the profile's
-            ' transparent color.
+            ' Any nonzero angle counts as rotated. Only a rotated image has its empty colour keyed
+            ' out.
             If AppState.RotationAngle Then
-                If AppState.CurrentProfile.UseTransparency Then croppedImage.MakeTransparent(Color.FromArgb(AppState.CurrentProfile.TransparentRed, AppState.CurrentProfile.TransparentGreen, AppState.CurrentProfile.TransparentBlue))
+                If AppState.BackgroundSettings.MakeTransparent Then croppedImage.MakeTransparent(AppState.EmptyColor)
             End If
 
             ' The bitmap is not disposed: under Mono the clipboard keeps it and reads it only when

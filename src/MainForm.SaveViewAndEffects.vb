@@ -119,7 +119,7 @@ Partial Public NotInheritable Class MainForm
                             Dim transparentImage As System.Drawing.Bitmap = croppedImage.Clone(newRect, System.Drawing.Imaging.PixelFormat.Format32bppArgb)
                             ' Every pixel matching the empty colour becomes transparent, including
                             ' any inside the picture itself.
-                            If AppState.BackgroundSettings.MakeTransparent = True Then transparentImage.MakeTransparent(Color.FromArgb(AppState.BackgroundSettings.EmptyColorR, AppState.BackgroundSettings.EmptyColorG, AppState.BackgroundSettings.EmptyColorB))
+                            If AppState.BackgroundSettings.MakeTransparent = True Then transparentImage.MakeTransparent(AppState.EmptyColor)
                             transparentImage.Save(savePath, ImageFormat.Png) : transparentImage.Dispose()
                         End If
                     Case Localizer.GetString(-1204994353) : croppedImage.Save(savePath, ImageFormat.Tiff)
@@ -177,24 +177,24 @@ SaveExit:
 
 #Region "Busy state"
 
-    Private hasBusyImage As Boolean
+    Private wasMagnifierOpen As Boolean
     ''' <summary>
-    ''' Pin Form To Top 
+    ''' Raises the form while the settings dialog is open (True), and restores the pin after it (False).
     ''' </summary>
     Private Sub SetBusyState(ByVal busy As Boolean)
-        ' Pinning hides the busy image if it is shown and remembers that. Releasing relaunches the
+        ' Going busy closes the magnifier if it is open and remembers that. Going back relaunches the
         ' viewer only in that case.
         If busy = True Then
-            hasBusyImage = AppState.IsBusyImageVisible()
-            If hasBusyImage = True Then AppState.HideBusyImage()
-            GetPinButton().Image = IconResources.PinnedIcon
+            wasMagnifierOpen = AppState.IsMagnifierOpen()
+            If wasMagnifierOpen = True Then AppState.CloseMagnifier()
+            GetPinButton().Image = IconResources.PinToTopPressed()
 
             ' Topmost is set briefly and cleared again to raise the window without leaving it
             ' pinned.
             NativeMethods.SetTopMost(Me.Handle.ToInt64(), True) : BringToFront() : Application.DoEvents()
             NativeMethods.SetTopMost(Me.Handle.ToInt64(), False)
         ElseIf busy = False Then
-            If hasBusyImage = True Then LaunchViewer(LaunchMode.Normal)
+            If wasMagnifierOpen = True Then LaunchViewer(LaunchMode.Normal)
             ApplyPinnedState()
         End If
     End Sub
@@ -336,7 +336,7 @@ SaveExit:
     End Sub
 
     Private Sub OnPanelTimer(sender As Object, e As EventArgs)
-        isSplitterBusy = False
+        isHoldWaiting = False
     End Sub
 
 #End Region
@@ -379,9 +379,9 @@ SaveExit:
             If flags.KeepContrastAmount OrElse flags.KeepGammaAmount OrElse flags.KeepContrastThreshold Then
                 ' Tonal work runs only if a value differs from neutral (0, 1, 1). Values not kept
                 ' are reset before applying.
-                If AppState.ContrastAmount <> 0 OrElse AppState.GammaAmount <> 1 OrElse AppState.ContrastThreshold <> 1 Then
+                If AppState.ContrastAmount <> 0 OrElse AppState.GammaAmount <> AppState.DefaultGamma OrElse AppState.ContrastThreshold <> 1 Then
                     If flags.KeepContrastAmount = False Then AppState.ContrastAmount = 0
-                    If flags.KeepGammaAmount = False Then AppState.GammaAmount = 1
+                    If flags.KeepGammaAmount = False Then AppState.GammaAmount = AppState.DefaultGamma
                     If flags.KeepContrastThreshold = False Then AppState.ContrastThreshold = 1
                     ApplyTonal(AppState.ContrastAmount, AppState.GammaAmount)
                 End If

@@ -36,9 +36,9 @@ Partial Public NotInheritable Class MainForm
             isPaintSuspended = False
         End If
 
-        For ctr As Integer = 1 To AppState.chu
+        For ctr As Integer = 1 To AppState.SlotCount
             itemSlots(ctr) = New ItemSlot(ctr)
-            AddHandler itemSlots(ctr).CreateFolderButton.Click, AddressOf ApplyNewItem
+            AddHandler itemSlots(ctr).ApplyButton.Click, AddressOf OnApplyButtonClick
             AddHandler itemSlots(ctr).AddButton.Click, AddressOf OnAddButtonClick
             AddHandler itemSlots(ctr).DeleteButton.Click, AddressOf OnDeleteButtonClick
             AddHandler itemSlots(ctr).TreeView.BeforeSelect, AddressOf CaptureCtrlState
@@ -66,7 +66,7 @@ Partial Public NotInheritable Class MainForm
         Dim left As Integer = GetMainSplitContainer().Left + GetMainSplitContainer().Panel2.Left
 
         isSelectBlocked = True
-        For ctr As Integer = 1 To AppState.chu
+        For ctr As Integer = 1 To AppState.SlotCount
             ' A slot whose tree shows another folder than its entry (after an insert or a delete)
             ' is loaded again, with that folder selected.
             Dim tree As TreeView = itemSlots(ctr).TreeView

@@ -1,10 +1,3 @@
-Imports System.Runtime.InteropServices
-Imports System.Drawing.Printing
-Imports vb = Microsoft.VisualBasic
-Imports System.Math
-Imports System.Reflection.Emit
-Imports System.Net.NetworkInformation
-
 Partial Public NotInheritable Class MainForm
     Inherits System.Windows.Forms.Form
     Implements IMessageFilter
@@ -14,9 +7,9 @@ Partial Public NotInheritable Class MainForm
 
 
     ''' <summary>
-    ''' VB arrays take an upper bound, so this holds AppState.chu + 1 slots, e.g. 10 when chu is 9.
+    ''' VB arrays take an upper bound, so this holds AppState.SlotCount + 1 slots, e.g. 10 when SlotCount is 9.
     ''' </summary>
-    Dim itemSlots(AppState.chu) As ItemSlot
+    Dim itemSlots(AppState.SlotCount) As ItemSlot
     Dim captionText As String = Localizer.cfi(-1204998488)
     Dim statusText As String = Localizer.cfi(-1204998526)
     Dim fitLockCount As Integer = 0
@@ -48,7 +41,7 @@ Partial Public NotInheritable Class MainForm
     ''' </summary>
     Dim selectedIndex As Integer = -1
     Dim isLayoutUpdating As Boolean = False
-    Dim isSplitterBusy As Boolean = False
+    Dim isHoldWaiting As Boolean = False
     Dim lockObject As New Object
     Dim dragPoints(2) As Point
     Dim overlayEnabled As Boolean = False
@@ -65,6 +58,6 @@ Partial Public NotInheritable Class MainForm
 
     End Sub
 
-    Dim slotPositions(AppState.chu) As Point
+    Dim slotPositions(AppState.SlotCount) As Point
 
 End Class

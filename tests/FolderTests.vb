@@ -108,13 +108,13 @@ Public Class FolderTests
                          warned = True
                          ClickButton(dialog, "OK")
                      End Sub)
-            Slots(form)(2).CreateFolderButton.PerformClick()
+            Slots(form)(2).ApplyButton.PerformClick()
             Assert.True(warned)
             Assert.False(AppState.TreesHidden)
             Assert.True(Slots(form)(2).Visible)
 
             AppState.Folders(1) = folders(0) : AppState.Folders(2) = folders(0)
-            Slots(form)(2).CreateFolderButton.PerformClick()
+            Slots(form)(2).ApplyButton.PerformClick()
             Assert.True(AppState.TreesHidden)
             Assert.False(Slots(form)(1).Visible Or Slots(form)(2).Visible)
         End Using
@@ -163,11 +163,11 @@ Public Class FolderTests
         Dim f() As String = MakeFolders("A", "B", "C", "X")
         Using form As MainForm = StartForm()
             AppState.Folders(1) = f(0) : AppState.Folders(2) = f(1) : AppState.Folders(3) = f(2) : AppState.FolderCount = 3
-            Run(form, "InsertPage", 2)
+            Run(form, "InsertSlot", 2)
             Assert.Equal({f(0), "", f(1), f(2)}, AppState.Folders.Skip(1).Take(4).ToArray())
             Assert.Equal(4, AppState.FolderCount)
             AppState.Folders(2) = f(3)
-            Run(form, "RemovePage", 1)
+            Run(form, "RemoveSlot", 1)
             Assert.Equal({f(3), f(1), f(2), ""}, AppState.Folders.Skip(1).Take(4).ToArray())
             Assert.Equal(3, AppState.FolderCount)
             Assert.All(AppState.Folders.Skip(4), Sub(folder) Assert.Equal("", folder))
@@ -179,10 +179,10 @@ Public Class FolderTests
         Using form As MainForm = StartForm()
             AppState.Folders(1) = "A" : AppState.Folders(2) = "" : AppState.FolderCount = 2
             Run(form, "UpdateButtonStates")
-            Assert.Equal(Color.LightSteelBlue, Slots(form)(2).CreateFolderButton.BackColor)
+            Assert.Equal(Color.LightSteelBlue, Slots(form)(2).ApplyButton.BackColor)
             AppState.Folders(2) = "B"
             Run(form, "UpdateButtonStates")
-            Assert.Equal(Color.FromArgb(0, 120, 215).ToArgb(), Slots(form)(2).CreateFolderButton.BackColor.ToArgb())
+            Assert.Equal(Color.FromArgb(0, 120, 215).ToArgb(), Slots(form)(2).ApplyButton.BackColor.ToArgb())
         End Using
     End Sub
 

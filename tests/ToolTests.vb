@@ -31,7 +31,7 @@ Public Class ToolTests
             Assert.True(offered)
             Assert.True(form.ThumbButton.Enabled)
 
-            Process.Start(AppState.EditorPath)
+            Process.Start(AppState.MagnifierPath)
             Threading.Thread.Sleep(300)
             Assert.True(AppState.IsMagnifierOpen())
             Run(form.ThumbButton, "OnMouseDown", Mouse(MouseButtons.Middle))
