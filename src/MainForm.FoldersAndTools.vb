@@ -332,9 +332,7 @@ Partial Public NotInheritable Class MainForm
 
             For ctr = 1 To AppState.FolderCount
 
-                Dim fileName As String = CStr(AppState.Folders(ctr))
-
-                If fileName = "" Then
+                If AppState.Folders(ctr) = "" Then
                     ' At least one has not been set, set clicked to false and exit the loop.
                     clicked = False
                     Exit For
